@@ -10,7 +10,7 @@ Public NotInheritable Class AppConfig
     Private Sub New()
         ' The database sits beside the per-user application data folder, one level up: "A\B\C"
         ' becomes "A\B\DB\DBInfo.sdf".
-        strDbServer = (My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData).Substring(0, (My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData).LastIndexOf("\")) + "\DB\DBInfo.sdf"
+        strDbServer = (My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData).Substring(0, (My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData).LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\DB\DBInfo.sdf"
     End Sub
     ''' <summary>
     ''' Created on first access, then reused for the whole process.

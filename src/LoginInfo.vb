@@ -66,6 +66,8 @@ Partial Public Class LoginInfo
             Select Case eUpdate
                 Case UpdateType.None
                     strValue = "Click"
+                Case UpdateType.Login
+                    strValue = "Login"
                 Case UpdateType.AtEnd
                     strValue = "AtEnd"
                 Case UpdateType.Auto
@@ -147,7 +149,7 @@ Partial Public Class LoginInfo
 #Region "Tasks"
     Dim lPendingTasks As Pendings
 
-    Private Sub LoadPendingTasks()
+    Friend Sub LoadPendingTasks()
         WriteLog(My.Resources.Translates.Cargando_tareas_pendientes, False, MsgBoxStyle.Information)
         lPendingTasks = New Pendings()
         AddHandler lPendingTasks.ChangedState, AddressOf ChangedStateInTasks

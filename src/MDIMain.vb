@@ -140,6 +140,8 @@ Public Class MDIMain
 
     Private Sub MDIMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Utils2.CheckNewInstallation()
+        AddHandler Utils.ChangeStatusLabel, AddressOf UpdateStatusStrip
+        AddHandler Utils.LoadedPendingTasks, AddressOf LoadedPendingTasks
         ShowLogin(True)
 
         AddHandler ForAll.ExecutorAgent.CanceledTask, AddressOf CanceledTask
@@ -151,7 +153,7 @@ Public Class MDIMain
 
         ' The actions window has a different form name in release builds, so the lookup must match
         ' the one tsbActions_Click creates.
-        Dim frm = Utils.GetOpenForm(IIf(ForAll.ReleaseVersion, "frmActions", "frmActionsWithInfo"))
+        Dim frm As Object = Utils.GetOpenForm(IIf(ForAll.ReleaseVersion, "frmActions", "frmActionsWithInfo"))
         If frm Is Nothing Then Exit Sub
         frm.UpdatePendingTasks(Tasks.State.Canceled, ForAll.actLogin.GetPendingTasks.Count, strDomain)
     End Sub
@@ -267,6 +269,12 @@ Public Class MDIMain
         Dim frmTables As New frmTables
         frmTables.MdiParent = Me
         frmTables.Show()
+    End Sub
+
+    Private Sub tsbCats_Click(sender As Object, e As EventArgs) Handles tsbCats.Click
+        Dim frmClasificacion As New frmClasificacion
+        frmClasificacion.MdiParent = Me
+        frmClasificacion.Show()
     End Sub
 
     Private Sub tsmiLog_Click(sender As Object, e As EventArgs) Handles tsmiLog.Click, tsmiStatusLog.Click
@@ -429,7 +437,7 @@ Public Class MDIMain
         ' the status update or ShowLogin gets here first.
         bOpenActions = False
 
-        Dim frm = Utils.GetOpenForm(IIf(ForAll.ReleaseVersion, "frmActions", "frmActionsWithInfo"))
+        Dim frm As Object = Utils.GetOpenForm(IIf(ForAll.ReleaseVersion, "frmActions", "frmActionsWithInfo"))
         If frm Is Nothing Then
             ' The ChangingStatesInTasks handler is added only when the window is created, so
             ' reusing an open window adds no second subscription.
@@ -483,7 +491,7 @@ Public Class MDIMain
     End Sub
 
     'Help
-    Private Sub tsmiContent_Click(sender As Object, e As EventArgs) Handles tsmiContent.Click
+    Private Sub tsmiContent_Click(sender As Object, e As EventArgs) Handles tsmiContent.Click, tsbHelp.Click
         Try
             ' For a Spanish culture this opens Help\es.solviLia.pdf under the application folder. If
             ' the file is missing or no viewer opens it, an error message is shown.

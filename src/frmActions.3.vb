@@ -288,7 +288,7 @@ Partial Public Class frmActions
 
             lvResults.Columns.Clear()
             lvResults.Items.Clear()
-            SendMessage(lvResults.Handle, 11, 0, 0)
+            lvResults.BeginUpdate()
             lvResults.ListViewItemSorter = Nothing
 
             If dtCurrentSearch IsNot Nothing Then
@@ -364,7 +364,7 @@ Partial Public Class frmActions
         Catch ex As Exception
 
         Finally
-            SendMessage(lvResults.Handle, 11, 1, 0)
+            lvResults.EndUpdate()
             ClearMemory()
             SetCursorDefault()
         End Try

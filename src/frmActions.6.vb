@@ -14,13 +14,13 @@ Partial Public Class frmActions
         bIgnoreChanges = True
         RestartControls()
 
-        Dim tasks As New Tasks.Pendings
+        Dim pendingsSelected As New Tasks.Pendings
         Dim dictTiposCambio_TiposAccion As New Dictionary(Of XmlRpc.TipoCambio, List(Of Tasks.TipoAccion))
         Dim intCountDominiosElegidos As Integer
         Dim dictDomainsResults As New Dictionary(Of String, List(Of ListViewItem))
 
         'Devolvemos los datos para aplionar a la selección: Copiamos las listas para no perder las selecionadas
-        GetValuesSelected(tasks, dictTiposCambio_TiposAccion, dictDomainsResults)
+        GetValuesSelected(pendingsSelected, dictTiposCambio_TiposAccion, dictDomainsResults)
         ' The counter holds the DNS row count left by the previous domain and starts at 0.
         ' Example, starting from one row: a first domain with three servers writes each value,
         ' adds rows at n=1 and n=2, and the counter becomes 3. A second domain with four compares
@@ -33,7 +33,7 @@ Partial Public Class frmActions
         'CARGAMOS LAS TAREAS PENDIENTES
 
         'Establecer TODAS las tareas pendientes encontradas en las pantallas
-        For Each tp As Dictionary(Of XmlRpc.TipoCambio, Dictionary(Of Tasks.TipoAccion, Tasks.Pending)) In tasks.Values
+        For Each tp As Dictionary(Of XmlRpc.TipoCambio, Dictionary(Of Tasks.TipoAccion, Tasks.Pending)) In pendingsSelected.Values
 
             'para mantener un orden de cro, hago un iterador sobre un enumerable y no sobre la litsta de pendientes
             For Each eTipoCambio As XmlRpc.TipoCambio In [Enum].GetValues(GetType(XmlRpc.TipoCambio))
@@ -158,7 +158,7 @@ Partial Public Class frmActions
                         Case TipoCambio.Bloqueos
                             If tp(eTipoCambio).ContainsKey(Tasks.TipoAccion.Lock) Then
                                 chkLock.Checked = True
-                                SetValueToControl(rbAutoAct, rbAutoDes, tp(eTipoCambio)(Tasks.TipoAccion.Lock).Values.GetValue("Lock", False))
+                                SetValueToControl(rbLockAct, rbLockDes, tp(eTipoCambio)(Tasks.TipoAccion.Lock).Values.GetValue("Lock", False))
                             Else
                                 AddTaskDoDict(dictTiposCambio_TiposAccion, eTipoCambio, Tasks.TipoAccion.Lock)
                             End If
@@ -166,7 +166,7 @@ Partial Public Class frmActions
                         Case TipoCambio.Whois
                             If tp(eTipoCambio).ContainsKey(Tasks.TipoAccion.Whois) Then
                                 chkWhois.Checked = True
-                                SetValueToControl(rbAutoAct, rbAutoDes, tp(eTipoCambio)(Tasks.TipoAccion.Whois).Values.GetValue("Whois", False))
+                                SetValueToControl(rbWhoisAct, rbWhoisDes, tp(eTipoCambio)(Tasks.TipoAccion.Whois).Values.GetValue("Whois", False))
                             Else
                                 AddTaskDoDict(dictTiposCambio_TiposAccion, eTipoCambio, Tasks.TipoAccion.Whois)
                             End If
@@ -285,7 +285,7 @@ Partial Public Class frmActions
         chkAuto.Enabled = gbAuto.Enabled
 
         ' Enabled only when GetValuesSelected returned pending entries.
-        buDelTasks.Enabled = (tasks.Count > 0)
+        buDelTasks.Enabled = (pendingsSelected.Count > 0)
 
         CheckEtiquetas(dictDomainsResults.Keys.ToList)
 
@@ -506,13 +506,11 @@ Partial Public Class frmActions
                     My.Computer.Clipboard.SetText(strContent)
 
                 ElseIf e.KeyCode = Keys.E AndAlso lvResults.Items.Count > 0 Then
-                    ' The two calls wrap the selection loop. If the loop throws, the second call
-                    ' is skipped.
-                    SendMessage(lvResults.Handle, 11, 0, 0)
+                    lvResults.BeginUpdate()
                     For Each item As ListViewItem In lvResults.Items
                         item.Selected = True
                     Next
-                    SendMessage(lvResults.Handle, 11, 1, 0)
+                    lvResults.EndUpdate()
                 End If
             Catch ex As Exception
 

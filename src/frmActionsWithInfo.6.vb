@@ -20,7 +20,7 @@ Partial Public Class frmActionsWithInfo
 
         For Each strdomain As String In tsks.Keys
             Dim tpcambios As Dictionary(Of XmlRpc.TipoCambio, Dictionary(Of TipoAccion, Pending))
-            tpcambios = tsks(strdomain)
+            tpcambios = tsks.Item(strdomain)
             ' Each pass takes the first action of the first change type. If removal throws, that
             ' whole change type is dropped, including any other actions under it, so the loop
             ' moves on instead of retrying it.

@@ -40,6 +40,15 @@ Public Module XmlRpc
         Throw New Exception("NOT IMPLEMENTED COMMMAND")
     End Function
     ''' <summary>
+    ''' Crea o proxy; o appSetting XmlRpcUrl, se existe, substitúe o enderezo do atributo XmlRpcUrl.
+    ''' </summary>
+    Private Function CreateProxy() As XmlRPCDH
+        Dim proxy As XmlRPCDH = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(XmlRPCDH))
+        Dim strUrl As String = System.Configuration.ConfigurationManager.AppSettings("XmlRpcUrl")
+        If strUrl <> Nothing Then proxy.Url = strUrl
+        Return proxy
+    End Function
+    ''' <summary>
     ''' Faz o login na web do cliente
     ''' </summary>
     ''' <param name="strUser"></param>
@@ -51,7 +60,7 @@ Public Module XmlRpc
             If Not My.Computer.Network.IsAvailable Then
                 Return Nothing
             End If
-            Dim proxy As XmlRPCDH = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(XmlRPCDH))
+            Dim proxy As XmlRPCDH = CreateProxy()
             WriteLog("Vai executar por RPC o login")
             Dim myDebug As New Tracer
             myDebug.Attach(proxy)
@@ -111,7 +120,7 @@ Public Module XmlRpc
                 Return False
             End If
             WriteLog("Vai executar por RPC o GetData")
-            Dim proxy As XmlRPCDH = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(XmlRPCDH))
+            Dim proxy As XmlRPCDH = CreateProxy()
             Dim intStart As Integer = 0
             ' Page size per request. With a server total of 2500, requests start at rows 0, 1000
             ' and 2000.
@@ -226,7 +235,7 @@ NonTratoOValor:
                 Return False
             End If
             WriteLog("Vai executar por RPC o GetStructureTables")
-            Dim proxy As XmlRPCDH = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(XmlRPCDH))
+            Dim proxy As XmlRPCDH = CreateProxy()
             ServicePointManager.SecurityProtocol = httpsProtocol
             Dim vfinal = proxy.GetStructureTables(actLogin.Login, actLogin.Password)
             WriteLog("Executado por RPC o GetStructureTables")
@@ -280,7 +289,7 @@ NonTratoOValor:
                 Return Nothing
             End If
             WriteLog("Vai executar por RPC o ExecuteCommand")
-            Dim proxy As XmlRPCDH = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(XmlRPCDH))
+            Dim proxy As XmlRPCDH = CreateProxy()
             WriteLog(String.Format("{0} Executa para {1}: {2}", [Enum].GetName(GetType(TipoCambio), eCambio), strDominio, Now.ToLongTimeString), False, MsgBoxStyle.Exclamation)
             Dim strNewValues = New XmlRpcStruct
             Dim strCommand As String = Nothing
