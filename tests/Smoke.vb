@@ -1,0 +1,6 @@
+Public Class Smoke
+    <Test>
+    Public Sub Nada()
+        Assert.Pass()
+    End Sub
+End Class
