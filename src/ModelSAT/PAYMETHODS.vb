@@ -5,6 +5,6 @@ Namespace ModelSAT
 Public Enum PAYMETHODS
     Contado = 1
     Tarjeta = 2
-    eMonedero = 3
+    eMonedero = 4
 End Enum
 End Namespace

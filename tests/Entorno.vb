@@ -1,0 +1,56 @@
+Imports System.Net.Sockets
+
+''' <summary>
+''' Arranca o servizo substituto (tests/App.config apunta a el) e conecta co login de proba
+''' tal como o fai a xanela de login do programa.
+''' </summary>
+<SetUpFixture>
+Public Class Entorno
+    Public Const k_Porto As Integer = 8472
+    Private Shared prServidor As Process
+
+    <OneTimeSetUp>
+    Public Sub Arrancar()
+        Dim strDir As String = TestContext.CurrentContext.TestDirectory
+        prServidor = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1}", IO.Path.Combine(strDir, "RegistrarService.exe"), k_Porto)) With {.UseShellExecute = False})
+        For i As Integer = 1 To 100
+            Try
+                Using cli As New TcpClient("127.0.0.1", k_Porto)
+                    Exit For
+                End Using
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        solviLia.Utils2.CheckNewInstallation()
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub Parar()
+        If prServidor IsNot Nothing AndAlso Not prServidor.HasExited Then prServidor.Kill()
+    End Sub
+
+    ''' <summary>
+    ''' Login polo diálogo do programa (frmLoginExt, botón Aceptar), con táboas actualizadas se se pide.
+    ''' </summary>
+    Public Shared Function Conectar(Optional bActualizar As Boolean = True) As solviLia.LoginInfo
+        Using frm As New solviLia.frmLoginExt
+            frm.txLogin.Text = "demo"
+            frm.txPassword.Text = "demo"
+            frm.buAccept.PerformClick()
+        End Using
+        If bActualizar Then
+            solviLia.ForAll.actLogin.UpdateTables()
+            EsperarFio(solviLia.ForAll.thThreadingUpdate)
+        End If
+        Return solviLia.ForAll.actLogin
+    End Function
+
+    Public Shared Sub EsperarFio(th As Threading.Thread)
+        If th IsNot Nothing Then Assert.IsTrue(th.Join(60000), "o fío non rematou")
+    End Sub
+
+    Public Shared Function Filas(strSql As String) As DataTable
+        Return solviLia.ForAll.DH.Conexion.GetTable(String.Format(strSql, solviLia.ForAll.actLogin.Token), "t", False)
+    End Function
+End Class
