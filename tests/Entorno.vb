@@ -6,7 +6,10 @@ Imports System.Net.Sockets
 ''' </summary>
 <SetUpFixture>
 Public Class Entorno
-    Public Const k_Porto As Integer = 8472
+    ''' <summary>
+    ''' O porto sae do enderezo de tests/App.config (o mesmo que le o programa).
+    ''' </summary>
+    Public Shared ReadOnly k_Porto As Integer = New Uri(System.Configuration.ConfigurationManager.AppSettings("XmlRpcUrl")).Port
     Private Shared prServidor As Process
 
     <OneTimeSetUp>
