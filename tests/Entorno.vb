@@ -40,6 +40,7 @@ Public Class Entorno
         Using frm As New solviLia.frmLoginExt
             frm.txLogin.Text = "demo"
             frm.txPassword.Text = "demo"
+            frm.Show()
             frm.buAccept.PerformClick()
         End Using
         If bActualizar Then

@@ -14,7 +14,7 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 home=$(mktemp -d)
 HOME=$home XDG_CONFIG_HOME=$home/.config MONO_IOMAP=all mono "$runner" "$out/solviLia.Tests.dll" \
-  --result="$home/TestResult.xml" --inprocess --noheader
+  --result="$home/TestResult.xml" --inprocess --noheader --trace=Off
 rc=$?
 [ -n "$xvfb" ] && kill $xvfb
 res=$(grep -o '<test-run [^>]*>' "$home/TestResult.xml" 2>/dev/null)
