@@ -14,8 +14,22 @@ Public Class Entorno
 
     <OneTimeSetUp>
     Public Sub Arrancar()
-        Dim strDir As String = TestContext.CurrentContext.TestDirectory
-        prServidor = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1}", IO.Path.Combine(strDir, "RegistrarService.exe"), k_Porto)) With {.UseShellExecute = False})
+        ArrancarServidor(Nothing)
+        solviLia.Utils2.CheckNewInstallation()
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub Deter()
+        Parar()
+    End Sub
+
+    ''' <summary>
+    ''' Arranca o servizo co ficheiro de datos dado (Nothing: o datos.xml de seu).
+    ''' </summary>
+    Public Shared Sub ArrancarServidor(strDatos As String)
+        Dim strArgs As String = String.Format("""{0}"" {1}", IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "RegistrarService.exe"), k_Porto)
+        If strDatos IsNot Nothing Then strArgs &= String.Format(" ""{0}""", strDatos)
+        prServidor = Process.Start(New ProcessStartInfo("mono", strArgs) With {.UseShellExecute = False})
         For i As Integer = 1 To 100
             Try
                 Using cli As New TcpClient("127.0.0.1", k_Porto)
@@ -25,12 +39,13 @@ Public Class Entorno
                 Threading.Thread.Sleep(100)
             End Try
         Next
-        solviLia.Utils2.CheckNewInstallation()
     End Sub
 
-    <OneTimeTearDown>
-    Public Sub Parar()
-        If prServidor IsNot Nothing AndAlso Not prServidor.HasExited Then prServidor.Kill()
+    Public Shared Sub Parar()
+        If prServidor IsNot Nothing AndAlso Not prServidor.HasExited Then
+            prServidor.Kill()
+            prServidor.WaitForExit()
+        End If
     End Sub
 
     ''' <summary>

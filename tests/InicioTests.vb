@@ -28,4 +28,84 @@ Public Class InicioTests
         Assert.AreNotEqual(Date.MinValue, New LoginInfo("demo", "demo").LastUpdate)
     End Sub
 
+    <Test>
+    Public Sub CopiaERestauracion_DevolvenAFilaBorrada()
+        Dim login As LoginInfo = Entorno.Conectar()
+        login.BackupTables()
+        Entorno.EsperarFio(ForAll.thThreadingBackup)
+        ForAll.DH.Conexion.ExecuteNonQuery(String.Format("DELETE FROM {0}t1 WHERE dominio='marca-demo.eu'", login.Token))
+        Assert.AreEqual(5, Entorno.Filas("SELECT * FROM {0}t1 AS t").Rows.Count)
+        login.RestoreTables()
+        Assert.AreEqual(1, Entorno.Filas("SELECT * FROM {0}t1 AS t WHERE dominio='marca-demo.eu'").Rows.Count)
+    End Sub
+
+    <Test>
+    Public Sub Opcions_GardadasELidasPorUnNovoLogin()
+        Dim login As LoginInfo = Entorno.Conectar(False)
+        login.Update = LoginInfo.UpdateType.Login
+        login.HoursBackup = 5
+        Dim novo As New LoginInfo("demo", "demo")
+        Assert.AreEqual(LoginInfo.UpdateType.Login, novo.Update)
+        Assert.AreEqual(LoginInfo.BackupType.Auto, novo.Backup)
+        Assert.AreEqual(5, novo.HoursBackup)
+        login.HoursUpdate = 3
+        Assert.AreEqual(3, New LoginInfo("demo", "demo").HoursUpdate)
+        login.Update = LoginInfo.UpdateType.AtEnd
+        login.Backup = LoginInfo.BackupType.None
+        Assert.AreEqual(LoginInfo.BackupType.None, New LoginInfo("demo", "demo").Backup)
+    End Sub
+
+    <Test>
+    Public Sub TarefasPendentes_CarganseNoLogin()
+        Dim login As LoginInfo = Entorno.Conectar(False)
+        Dim iId As Integer = ForAll.DH.Conexion.ExecuteInsert(String.Format("INSERT INTO {0}Tasks (Domain, TipoOrden, TipoAccion) VALUES('tienda-demo.es', 3, {1})", login.Token, CInt(Tasks.TipoAccion.Lock)))
+        ForAll.DH.Conexion.ExecuteNonQuery(String.Format("INSERT INTO {0}TasksValues SELECT {1},'Lock','True'", login.Token, iId))
+        login = Entorno.Conectar(False)
+        For i As Integer = 1 To 100
+            If login.GetPendingTasks.Count > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Dim tsk As Tasks.Pending = login.GetPendingTask("tienda-demo.es", XmlRpc.TipoCambio.Bloqueos, Tasks.TipoAccion.Lock, True)
+        Assert.IsNotNull(tsk)
+        Assert.AreEqual("True", tsk.Values.GetValue("Lock", Nothing))
+        login.RemovePendingTasks()
+        Assert.AreEqual(0, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1").Rows.Count)
+    End Sub
+
+    <Test>
+    Public Sub GetData_LotesDe500ValoresNoFiltro()
+        Dim login As LoginInfo = Entorno.Conectar(False)
+        Dim lFiltro As New List(Of String)
+        For i As Integer = 1 To 1200
+            lFiltro.Add("nada" & i & ".com")
+        Next
+        lFiltro.Insert(3, "tienda-demo.es")
+        lFiltro.Add("marca-demo.eu")
+        Dim lFilas As New List(Of String)
+        Assert.IsTrue(XmlRpc.XmlRpc.GetData(login, "t3", lFiltro, lFilas))
+        Assert.AreEqual(2, lFilas.Count)
+    End Sub
+
+    <Test>
+    Public Sub GetData_PaxinasDe1000Filas()
+        Dim strDatos As String = IO.Path.Combine(IO.Path.GetTempPath(), "datos-paxinas.xml")
+        Dim xDatos = XDocument.Load(IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "datos.xml"))
+        Dim xT5 = xDatos.Descendants("tabla").First(Function(t) t.Attribute("nombre").Value = "t5")
+        For i As Integer = 1 To 1500
+            xT5.Add(New XElement("fila", New XAttribute("id", 1000 + i), New XAttribute("usuario", "demo"), New XAttribute("idtipo", "1"), New XAttribute("alias", "alias " & i)))
+        Next
+        xDatos.Save(strDatos)
+        Entorno.Parar()
+        Try
+            Entorno.ArrancarServidor(strDatos)
+            Dim login As LoginInfo = Entorno.Conectar(False)
+            Dim lFilas As New List(Of String)
+            Assert.IsTrue(XmlRpc.XmlRpc.GetData(login, "t5", "demo", lFilas))
+            Assert.AreEqual(1504, lFilas.Count)
+        Finally
+            Entorno.Parar()
+            Entorno.ArrancarServidor(Nothing)
+        End Try
+    End Sub
+
 End Class
