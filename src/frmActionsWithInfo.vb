@@ -110,7 +110,7 @@ Partial Class frmActionsWithInfo
     ''' CustomSource and AutoCompleteMode is not None. Strings added to the collection later show up
     ''' in the same text boxes without reassigning it.
     ''' </summary>
-    Private strAvailableDNS As AutoCompleteStringCollection
+    Private strAvailableDNS As New AutoCompleteStringCollection
     Private frmFiltro As frmFiltros
     Private arrCurrentFiltro As String()
     Private ctrlDNSLast As Control 'para recordar el último control que ocasionó el control.leave()

@@ -147,7 +147,24 @@ Namespace System.Data.SqlServerCe
             If texto Is Nothing Then Return 0
             ' The command is made now, so it joins whatever transaction is open at fill time.
             Interno.SelectCommand = Sql.Comando(texto, con)
-            Return Interno.Fill(dataSet, srcTable)
+            If Interno.MissingSchemaAction <> MissingSchemaAction.AddWithKey OrElse Not ClavesDeVariasTaboas() Then Return Interno.Fill(dataSet, srcTable)
+            ' As with SQL Server Compact, a key spread over several tables of a join gives no primary key.
+            Interno.MissingSchemaAction = MissingSchemaAction.Add
+            Try
+                Return Interno.Fill(dataSet, srcTable)
+            Finally
+                Interno.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            End Try
+        End Function
+
+        Private Function ClavesDeVariasTaboas() As Boolean
+            Dim taboas As New HashSet(Of String)
+            Using lector = Interno.SelectCommand.ExecuteReader(CommandBehavior.KeyInfo Or CommandBehavior.SchemaOnly)
+                For Each fila As DataRow In lector.GetSchemaTable().Rows
+                    If fila("IsKey") IsNot DBNull.Value AndAlso CBool(fila("IsKey")) Then taboas.Add(CStr(fila("BaseTableName")))
+                Next
+            End Using
+            Return taboas.Count > 1
         End Function
     End Class
 
