@@ -247,24 +247,27 @@ Partial Public Class frmActions
                                               "SELECT DISTINCT tabla.dominio, tipo_producto, t4.nombre, t4.apellidos, t4.empresa, 1 as tipo_contacto " &
                                               "FROM {0}t1 as Tabla INNER JOIN {0}t3 AS t3 " &
                                               "  ON tabla.dominio=t3.dominio INNER JOIN {0}t4 AS t4 " &
-                                              "  ON t3.registrant=t4.id " &
+                                              "  ON t3.registrant=t4.id{1} " &
                                               "UNION " &
                                               "SELECT DISTINCT tabla.dominio, tipo_producto, t4.nombre, t4.apellidos, t4.empresa, 10 as tipo_contacto " &
                                               "FROM {0}t1 as Tabla INNER JOIN {0}t3 AS t3 " &
                                               "  ON tabla.dominio=t3.dominio INNER JOIN {0}t4 AS t4 " &
-                                              "  ON t3.admin=t4.id " &
+                                              "  ON t3.admin=t4.id{1} " &
                                               "UNION " &
                                               "SELECT DISTINCT tabla.dominio, tipo_producto, t4.nombre, t4.apellidos, t4.empresa, 100 as tipo_contacto " &
                                               "FROM {0}t1 as Tabla INNER JOIN {0}t3 AS t3 " &
                                               "  ON tabla.dominio=t3.dominio INNER JOIN {0}t4 AS t4 " &
-                                              "  ON t3.tech=t4.id " &
+                                              "  ON t3.tech=t4.id{1} " &
                                               "UNION " &
                                               "SELECT DISTINCT tabla.dominio, tipo_producto, t4.nombre, t4.apellidos, t4.empresa, 1000 as tipo_contacto " &
                                               "FROM {0}t1 as Tabla INNER JOIN {0}t3 AS t3 " &
                                               "  ON tabla.dominio=t3.dominio INNER JOIN {0}t4 AS t4 " &
-                                              "  ON t3.billing=t4.id) AS tabla " &
+                                              "  ON t3.billing=t4.id{1}) AS tabla " &
                                               "GROUP BY tabla.dominio, tipo_producto, tabla.nombre, tabla.apellidos, tabla.empresa",
-                                              actLogin.Token)
+                                              actLogin.Token, strFiltro)
+                    ' The filter goes into each part of the union, before GROUP BY, where the
+                    ' columns of t1 are still at hand; it is not appended again below.
+                    strFiltro = Nothing
 
                 Case 4
                     strSelect = "SELECT DISTINCT tabla.dominio, tipo_producto, t3.dns1, t3.dns2, t3.dns3, t3.dns4, t3.dns5, t3.dns6, t3.dns7, t3.dns8, t3.dns9, t3.dns10, t3.dns11, t3.dns12 FROM " & actLogin.Token & "t1 as Tabla INNER JOIN " & actLogin.Token & "t3 AS t3 ON tabla.dominio=t3.dominio"

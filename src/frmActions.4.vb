@@ -154,8 +154,7 @@ Partial Public Class frmActions
                 strFecha = String.Format(My.Resources.Translates.entre_fechas, dtIni.ToShortDateString, dtFin.ToShortDateString)
             Else
                 If Not bForceToEnd Then
-                    MsgBox(My.Resources.Translates.Introduzca_el_nombre_del_contacto_que_desea_buscar, MsgBoxStyle.Exclamation)
-                    txContacto.Focus()
+                    MsgBox(My.Resources.Translates.Introduzca_la_fecha_de_expiración_que_desea_buscar, MsgBoxStyle.Exclamation)
                     Throw New CancelProccess
                 End If
             End If

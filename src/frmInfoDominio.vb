@@ -78,7 +78,7 @@ Public Class frmInfoDominio
                 End If
             Next
         End If
-        dt = ForAll.DH.Conexion.GetTable(String.Format("SELECT t5.*, t6.*, t7.*, t8.* FROM {0}t5 AS t5 LEFT JOIN {0}t6 AS t6 ON t5.idtipo=t6.id LEFT JOIN {0}t7 AS t7 ON t7.facturacion_detalles_id=t5.id LEFT JOIN {0}t8 AS t8 ON t8.facturacion_detalles_id=t5.id LEFT JOIN {0}t9 AS t9 ON t9.facturacion_detalles_id=t5.id", ForAll.actLogin.Token), "t5", True)
+        dt = ForAll.DH.Conexion.GetTable(String.Format("SELECT t5.*, t6.*, t7.*, t8.* FROM {0}t5 AS t5 LEFT JOIN {0}t6 AS t6 ON t5.idtipo=t6.id LEFT JOIN {0}t7 AS t7 ON t7.facturacion_detalles_id=t5.id LEFT JOIN {0}t8 AS t8 ON t8.facturacion_detalles_id=t5.id LEFT JOIN {0}t9 AS t9 ON t9.facturacion_detalles_id=t5.id WHERE t5.id IN (SELECT t10.facturacion_detalles_pago_id FROM {0}t1 AS t1 INNER JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id WHERE t1.dominio='{1}')", ForAll.actLogin.Token, strDominioSql), "t5", True)
         If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
             For Each col As DataColumn In dt.Columns
                 If Utils.IsValidColumn(New Object() {"t5", "t6", "t7", "t8", "t9"}, col.Caption) Then

@@ -105,7 +105,8 @@ Public Class frmInfoDominioShort
                     Case Else
                         tpago = "t7"
                 End Select
-                Dim tbTipoPago As DataTable = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT {2} FROM {0}{1} AS metodo", ForAll.actLogin.Token, tpago, consTP), "metodo", True)
+                ' Only the payment data the domain's billing record points to (t5.id).
+                Dim tbTipoPago As DataTable = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT {2} FROM {0}{1} AS metodo WHERE metodo.facturacion_detalles_id={3}", ForAll.actLogin.Token, tpago, consTP, SafeCInt(DB.ConnectionUtils.GetValue(tbT3.Rows(0)("id")), True)), "metodo", True)
                 Dim lista As New List(Of String)
                 For Each fila As DataRow In tbTipoPago.Rows
                     For i As Integer = 0 To tbTipoPago.Columns.Count - 1

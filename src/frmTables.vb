@@ -55,8 +55,8 @@ Public Class frmTables
         dictTipoContacto.Add("admin", "admin")
         dictTipoContacto.Add("facturación", "billing")
         dictTipoContacto.Add("soporte", "tech")
-        dictTipoContacto.Add("email registrante", "campo")
-        dictTipoContacto.Add("email del admin", "campo")
+        dictTipoContacto.Add("email registrante", "registrant")
+        dictTipoContacto.Add("email del admin", "admin")
 
         For Each strBusqueda As String In dictTipoContacto.Keys
             cbContactoTipo.Items.Add(strBusqueda)
@@ -149,8 +149,8 @@ Public Class frmTables
                 Case 1 ' Productos expirados / activos / suspendidos
                     strSelect = "SELECT DISTINCT tabla.dominio, tipo_contratacion, estado FROM " & actLogin.Token & "t1 as Tabla"
                 ' The contact table is joined on any of the four roles, so a domain can give one
-                ' row per distinct contact. The DNS and contact filters in GetFiltro refer to t3,
-                ' which only cases 2, 3 and 4 join.
+                ' row per distinct contact. The DNS filter in GetFiltro refers to t3, which only
+                ' cases 2, 3 and 4 join.
                 Case 2, 3 ' Contactos asignados
                     strSelect = "SELECT DISTINCT tabla.dominio, t4.* FROM " & actLogin.Token & "t1 as Tabla INNER JOIN " & actLogin.Token & _
                         "t3 AS t3 ON tabla.dominio=t3.dominio LEFT JOIN " & actLogin.Token & _
@@ -296,7 +296,11 @@ Public Class frmTables
                 txContacto.Focus()
                 Throw New CancelProccess
             Else
-                listFiltros.Add(dictTipoContacto(cbContactoTipo.Text) & String.Format(dictTipoBusqueda(cbContactoFiltro.Text), txContacto.Text.Replace("'", "''")))
+                ' As in the actions window: the contact of that role (t3 column joined to t4.id),
+                ' compared by e-mail or by "nombre apellidos (empresa)".
+                Dim strCampo As String = "email_contacto"
+                If cbContactoTipo.Text.StartsWith("email") = False Then strCampo = "rtrim(ltrim(case when nombre is null then '' else nombre end+' '+case when apellidos is null then '' else apellidos end+' ('+case when empresa is null then '' else empresa end+')'))"
+                listFiltros.Add(String.Format("tabla.dominio IN (SELECT dominio FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON {1}=t4.id WHERE {2} {3} GROUP BY dominio)", actLogin.Token, dictTipoContacto(cbContactoTipo.Text), strCampo, String.Format(dictTipoBusqueda(cbContactoFiltro.Text), txContacto.Text.Replace("'", "''"))))
             End If
         End If
 

@@ -147,6 +147,9 @@ Namespace System.Data.SqlServerCe
             If texto Is Nothing Then Return 0
             ' The command is made now, so it joins whatever transaction is open at fill time.
             Interno.SelectCommand = Sql.Comando(texto, con)
+            ' SQLite gives the columns on the outer side of a LEFT JOIN the keys and NOT NULL of their
+            ' tables, so a row without a match would break them; SQL Server Compact has them nullable.
+            If Sql.reLeftJoin.IsMatch(texto) Then dataSet.EnforceConstraints = False
             Return Interno.Fill(dataSet, srcTable)
         End Function
     End Class
@@ -227,6 +230,7 @@ Namespace System.Data.SqlServerCe
             Return cmd
         End Function
 
+        Friend ReadOnly reLeftJoin As New Regex("\bLEFT\s+(OUTER\s+)?JOIN\b", RegexOptions.IgnoreCase)
         Friend ReadOnly reCambiaFilas As New Regex("^\s*(INSERT|UPDATE|DELETE)\s", RegexOptions.IgnoreCase)
         Private ReadOnly reIdentityInsert As New Regex("^\s*SET\s+IDENTITY_INSERT\s+\S+\s+(ON|OFF)\s*;?\s*$", RegexOptions.IgnoreCase)
         Private ReadOnly reArrobaIdentity As New Regex("^\s*SELECT\s+@@IDENTITY\s*;?\s*$", RegexOptions.IgnoreCase)
@@ -236,13 +240,17 @@ Namespace System.Data.SqlServerCe
         Private ReadOnly reIdentity As New Regex(
             "(?<=[(,]\s*)(?<col>[\w\[\]""]+)\s+\w+(\s*\([^)]*\))?(?<def>\s+DEFAULT\s+('[^']*'|[^\s,)]+))?\s+IDENTITY(\s*\(\s*-?\d+\s*,\s*-?\d+\s*\))?(?<resto>[^,]*)",
             RegexOptions.IgnoreCase)
+        ' "+" joining text around CASE expressions ("case ... end+' '+case ..."), which SQLite adds as numbers.
+        Private ReadOnly reFinMais As New Regex("\b(end)\s*\+", RegexOptions.IgnoreCase)
+        Private ReadOnly reMaisCase As New Regex("\+\s*(case)\b", RegexOptions.IgnoreCase)
 
         ''' <summary>
         ''' Rewrites the SQL Server Compact forms SQLite lacks; Nothing means there is nothing to run.
         ''' "SET IDENTITY_INSERT t ON|OFF" gives Nothing (SQLite accepts explicit ids anyway);
         ''' "SELECT @@IDENTITY" gives "SELECT last_insert_rowid()"; "DELETE t WHERE ..." gives
         ''' "DELETE FROM t WHERE ..."; in CREATE TABLE, "id integer IDENTITY CONSTRAINT pk PRIMARY
-        ''' KEY" gives "id INTEGER CONSTRAINT pk PRIMARY KEY", which SQLite numbers by itself.
+        ''' KEY" gives "id INTEGER CONSTRAINT pk PRIMARY KEY", which SQLite numbers by itself;
+        ''' in a query, "end+' '+case" gives "end||' '||case" (text joined, not added).
         ''' </summary>
         Function Reescribir(ByVal texto As String) As String
             If texto Is Nothing Then Return Nothing
@@ -260,7 +268,8 @@ Namespace System.Data.SqlServerCe
                         Return m.Groups("col").Value & " INTEGER" & m.Groups("def").Value & resto
                     End Function)
             End If
-            Return texto
+            If reCambiaFilas.IsMatch(texto) Then Return texto
+            Return reMaisCase.Replace(reFinMais.Replace(texto, "$1||"), "||$1")
         End Function
     End Module
 
