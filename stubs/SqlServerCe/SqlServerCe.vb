@@ -147,6 +147,9 @@ Namespace System.Data.SqlServerCe
             If texto Is Nothing Then Return 0
             ' The command is made now, so it joins whatever transaction is open at fill time.
             Interno.SelectCommand = Sql.Comando(texto, con)
+            ' SQLite gives the columns on the outer side of a LEFT JOIN the keys and NOT NULL of their
+            ' tables, so a row without a match would break them; SQL Server Compact has them nullable.
+            If Sql.reLeftJoin.IsMatch(texto) Then dataSet.EnforceConstraints = False
             If Interno.MissingSchemaAction <> MissingSchemaAction.AddWithKey OrElse Not ClavesDeVariasTaboas() Then Return Interno.Fill(dataSet, srcTable)
             ' As with SQL Server Compact, a key spread over several tables of a join gives no primary key.
             Interno.MissingSchemaAction = MissingSchemaAction.Add
@@ -244,6 +247,7 @@ Namespace System.Data.SqlServerCe
             Return cmd
         End Function
 
+        Friend ReadOnly reLeftJoin As New Regex("\bLEFT\s+(OUTER\s+)?JOIN\b", RegexOptions.IgnoreCase)
         Friend ReadOnly reCambiaFilas As New Regex("^\s*(INSERT|UPDATE|DELETE)\s", RegexOptions.IgnoreCase)
         Private ReadOnly reIdentityInsert As New Regex("^\s*SET\s+IDENTITY_INSERT\s+\S+\s+(ON|OFF)\s*;?\s*$", RegexOptions.IgnoreCase)
         Private ReadOnly reArrobaIdentity As New Regex("^\s*SELECT\s+@@IDENTITY\s*;?\s*$", RegexOptions.IgnoreCase)
@@ -253,13 +257,17 @@ Namespace System.Data.SqlServerCe
         Private ReadOnly reIdentity As New Regex(
             "(?<=[(,]\s*)(?<col>[\w\[\]""]+)\s+\w+(\s*\([^)]*\))?(?<def>\s+DEFAULT\s+('[^']*'|[^\s,)]+))?\s+IDENTITY(\s*\(\s*-?\d+\s*,\s*-?\d+\s*\))?(?<resto>[^,]*)",
             RegexOptions.IgnoreCase)
+        ' "+" joining text around CASE expressions ("case ... end+' '+case ..."), which SQLite adds as numbers.
+        Private ReadOnly reFinMais As New Regex("\b(end)\s*\+", RegexOptions.IgnoreCase)
+        Private ReadOnly reMaisCase As New Regex("\+\s*(case)\b", RegexOptions.IgnoreCase)
 
         ''' <summary>
         ''' Rewrites the SQL Server Compact forms SQLite lacks; Nothing means there is nothing to run.
         ''' "SET IDENTITY_INSERT t ON|OFF" gives Nothing (SQLite accepts explicit ids anyway);
         ''' "SELECT @@IDENTITY" gives "SELECT last_insert_rowid()"; "DELETE t WHERE ..." gives
         ''' "DELETE FROM t WHERE ..."; in CREATE TABLE, "id integer IDENTITY CONSTRAINT pk PRIMARY
-        ''' KEY" gives "id INTEGER CONSTRAINT pk PRIMARY KEY", which SQLite numbers by itself.
+        ''' KEY" gives "id INTEGER CONSTRAINT pk PRIMARY KEY", which SQLite numbers by itself;
+        ''' in a query, "end+' '+case" gives "end||' '||case" (text joined, not added).
         ''' </summary>
         Function Reescribir(ByVal texto As String) As String
             If texto Is Nothing Then Return Nothing
@@ -277,7 +285,8 @@ Namespace System.Data.SqlServerCe
                         Return m.Groups("col").Value & " INTEGER" & m.Groups("def").Value & resto
                     End Function)
             End If
-            Return texto
+            If reCambiaFilas.IsMatch(texto) Then Return texto
+            Return reMaisCase.Replace(reFinMais.Replace(texto, "$1||"), "||$1")
         End Function
     End Module
 
