@@ -259,9 +259,11 @@ Public Class MDIMain
         End If
         If ForAll.actLogin.Backup = LoginInfo.BackupType.Exit AndAlso
             Not ForAll.actLogin Is Nothing Then
+            RemoveHandler Utils.ChangeStatusLabel, AddressOf UpdateStatusStrip
             RaiseActionsTables(False)
         End If
-        ' Closing is never blocked; a backup on exit is started before the form goes.
+        ' Closing is never blocked; a backup on exit is started before the form goes, and no
+        ' longer reports to this form's status bar.
         e.Cancel = False
     End Sub
 
@@ -416,12 +418,12 @@ Public Class MDIMain
             End If
         End If
         Utils.SetCursorWait(Nothing)
+        ShowTasks()
         ' bwExecutor must not be busy here, because RunWorkerAsync throws
         ' InvalidOperationException otherwise. The call returns at once, so the wait cursor covers
         ' only the start, not the work.
         Me.bwExecutor.RunWorkerAsync(True)
         Utils.SetCursorDefault()
-        ShowTasks()
     End Sub
 
     Private Sub tsbActions_Click(sender As Object, e As EventArgs) Handles tsbActions.Click

@@ -383,6 +383,7 @@ Partial Public Class frmActions
         End If
         CheckDNSButtons()
         If buDNSDel.Enabled = False Then txDNSChange1.Focus()
+        SetPendingTasks(txDNSChange1.Tag, False)
     End Sub
 
     Private Sub CheckDNSButtons()

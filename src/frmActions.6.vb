@@ -272,7 +272,7 @@ Partial Public Class frmActions
             gbWhois.Enabled = (intEseCountDominios_Total = dictDomainsResults.Count)
 
             'Autoxxx
-            intEseCountDominios_Total = ForAll.DH.Conexion.GetTable(String.Format("SELECT count(*) FROM {0}t6 AS t6", ForAll.actLogin.Token), "t6", False).Rows.Count
+            intEseCountDominios_Total = ForAll.DH.Conexion.GetTable(String.Format("SELECT count(*) FROM {0}t6 AS t6", ForAll.actLogin.Token), "t6", False).Rows(0).Item(0)
             gbAuto.Enabled = (intEseCountDominios_Total > 0)
 
         Else

@@ -192,7 +192,7 @@ Public Class frmTasks
     End Sub
 
     Private Sub tsmiClean_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiClean.Click
-        For Each item As ListViewItem In lvPending.Items
+        For Each item As ListViewItem In New ArrayList(lvPending.Items)
             If item.Tag.estado <> TipoEstado.Pendiente And item.Tag.estado <> TipoEstado.Ejecutando Then
                 lvPending.Items.Remove(item)
             End If
@@ -215,7 +215,7 @@ Public Class frmTasks
         Next
     End Sub
 
-    Private Sub lvPending_ContextMenuStripChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvPending.ContextMenuStripChanged
+    Private Sub lvPending_ContextMenuStripChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmLv.Opening
         tsmiRetry.Enabled = False
         For Each item As ListViewItem In lvPending.SelectedItems
             If item.Tag.estado = TipoEstado.Error Then tsmiRetry.Enabled = True : Exit Sub
