@@ -1,0 +1,429 @@
+Imports solviLia
+Imports solviLia.Tasks
+Imports solviLia.XmlRpc
+
+''' <summary>
+''' Cambios na xanela de accións, a súa execución polo servizo substituto e a xanela de tarefas,
+''' coa xanela principal aberta como a abre o programa (login e xanela de accións).
+''' </summary>
+<NonParallelizable>
+Public Class CambiosTests
+    Private frmMain As MDIMain
+    Private frm As frmActions
+
+    <OneTimeSetUp>
+    Public Sub Abrir()
+        Entorno.Conectar()
+        ' Ao abrir, a xanela principal pide o login co seu diálogo: o usuario escribe e acepta.
+        Dim tmLogin As New Timer With {.Interval = 200}
+        AddHandler tmLogin.Tick, Sub()
+                                     Dim frmLogin As frmLoginExt = TryCast(Utils.GetOpenForm("frmLoginExt"), frmLoginExt)
+                                     If frmLogin Is Nothing OrElse Not frmLogin.Visible Then Return
+                                     tmLogin.Stop()
+                                     frmLogin.txLogin.Text = "demo"
+                                     frmLogin.txPassword.Text = "demo"
+                                     frmLogin.buAccept.PerformClick()
+                                 End Sub
+        tmLogin.Start()
+        frmMain = New MDIMain
+        frmMain.Show()
+        tmLogin.Dispose()
+        Assert.IsTrue(Esperar(Function() Utils.GetOpenForm("frmActions") IsNot Nothing), "non se abriu a xanela de accións")
+        frm = CType(Utils.GetOpenForm("frmActions"), frmActions)
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub Pechar()
+        ForAll.k_SaveSerialized = False
+        If Not frmMain.IsDisposed Then frmMain.Close()
+        Desligar()
+        Esperar(Function() ForAll.thThreadingBackup Is Nothing OrElse Not ForAll.thThreadingBackup.IsAlive)
+    End Sub
+
+    ''' <summary>
+    ''' Pechada a xanela principal, os avisos dos logins seguintes (noutras probas) xa non van a ela.
+    ''' </summary>
+    Private Sub Desligar()
+        RemoveHandler Utils.LoadedPendingTasks, AddressOf frmMain.LoadedPendingTasks
+        RemoveHandler Utils.ChangeStatusLabel, AddressOf frmMain.UpdateStatusStrip
+        RemoveHandler ForAll.ExecutorAgent.CanceledTask, AddressOf frmMain.CanceledTask
+    End Sub
+
+#Region "Traballos"
+
+    <Test, Order(1)>
+    Public Sub Cola_ReemprazoDNSEnDousDominiosGardaseEVolveAosEditores()
+        Seleccionar("ejemplo-demo.com", "nuevo-demo.net")
+        frm.cbDNSOld.Text = "ns2.demo-dns.example"
+        frm.cbDNSNew.Text = "ns9.demo-dns.example"
+        ForAll.actLogin.SavePendingTasks(False)
+
+        Dim t As DataTable = Entorno.Filas("SELECT t.Domain, v.[key], v.value FROM {0}Tasks AS t INNER JOIN {0}TasksValues AS v ON v.TaskId=t.Id WHERE t.pendiente=1 AND t.TipoOrden=0 AND t.TipoAccion=0 ORDER BY t.Domain")
+        Assert.AreEqual(2, t.Rows.Count)
+        For Each r As DataRow In t.Rows
+            Assert.AreEqual("ns2.demo-dns.example", r("key"))
+            Assert.AreEqual("ns9.demo-dns.example", r("value"))
+        Next
+        Assert.AreEqual(ForAll.k_ColorSelected, Fila("nuevo-demo.net").BackColor)
+        Assert.AreEqual(String.Format(solviLia.My.Resources.Translates.Hay_n_acciones_pendientes, 2), frmMain.tsbPendingTasks.Text)
+
+        Seleccionar("tienda-demo.es")
+        Seleccionar("ejemplo-demo.com", "nuevo-demo.net")
+        Assert.AreEqual("ns2.demo-dns.example", frm.cbDNSOld.Text)
+        Assert.AreEqual("ns9.demo-dns.example", frm.cbDNSNew.Text)
+    End Sub
+
+    <Test, Order(2)>
+    Public Sub BorrarPendentes_QuitaAsTarefasEAsCores()
+        Seleccionar("ejemplo-demo.com", "nuevo-demo.net")
+        frm.buDelTasks.PerformClick()
+
+        Assert.AreEqual(0, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain IN ('ejemplo-demo.com','nuevo-demo.net')").Rows.Count)
+        Assert.IsFalse(ForAll.actLogin.HasTasks("ejemplo-demo.com"))
+        Assert.AreEqual(frm.lvResults.BackColor, Fila("ejemplo-demo.com").BackColor)
+    End Sub
+
+    <Test, Order(3)>
+    Public Sub Executar_CambiaOServizoDeixaAsTarefasFeitasEORexeitadoNosErros()
+        Seleccionar("ejemplo-demo.com", "nuevo-demo.net")
+        frm.cbDNSOld.Text = "ns2.demo-dns.example"
+        frm.cbDNSNew.Text = "ns9.demo-dns.example"
+        Seleccionar("antiguo-demo.info")
+        frm.rbLockAct.Checked = True
+        ForAll.actLogin.SavePendingTasks(False)
+
+        Executar()
+
+        Assert.AreEqual("ns9.demo-dns.example", Entorno.Filas("SELECT dns2 FROM {0}t3 AS t WHERE dominio='nuevo-demo.net'").Rows(0)(0))
+        Dim t As DataTable = Entorno.Filas("SELECT Domain, pendiente, errores FROM {0}Tasks AS t WHERE Domain IN ('ejemplo-demo.com','nuevo-demo.net','antiguo-demo.info') ORDER BY Id DESC")
+        Assert.AreEqual(0, t.Select("pendiente=1").Length)
+        Dim strErro As String = solviLia.My.Resources.Translates.Error_simple & " El dominio antiguo-demo.info está desactivado y no admite cambios."
+        Assert.AreEqual(strErro, t.Select("Domain='antiguo-demo.info'")(0)("errores"))
+        Assert.AreEqual(strErro, UltimoErro())
+        Assert.AreEqual(0, ForAll.actLogin.GetPendingTasks.Count)
+
+        ' Volve deixar os servidores coa lista de servidores; a fila que se quita non conta
+        Seleccionar("ejemplo-demo.com", "nuevo-demo.net")
+        frm.tcActions.SelectedTab = frm.tpDNS
+        frm.txDNSChange1.Text = "ns1.demo-dns.example"
+        frm.buDNSAdd.PerformClick()
+        frm.flpDNSs.Controls("txDNSChange2").Text = "ns2.demo-dns.example"
+        frm.buDNSAdd.PerformClick()
+        frm.flpDNSs.Controls("txDNSChange3").Text = "ns3.demo-dns.example"
+        frm.buDNSDel.PerformClick()
+        Dim lServidores As Serializing.ListKeyValue = ForAll.actLogin.GetPendingTask("nuevo-demo.net", TipoCambio.DNSs, TipoAccion.DNSServers, True).Values
+        Assert.AreEqual({"Dns1", "Dns2"}, lServidores.Select(Function(kv) kv.Key).ToArray)
+        Executar()
+        Assert.AreEqual("ns2.demo-dns.example", Entorno.Filas("SELECT dns2 FROM {0}t3 AS t WHERE dominio='ejemplo-demo.com'").Rows(0)(0))
+    End Sub
+
+    <Test, Order(4)>
+    Public Sub XanelaDeTarefas_CancelarUnhaETodasReintentarELimpar()
+        Dim ft As frmTasks = Tarefas()
+        Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
+        Dim tAntiguo As New ToExecute("antiguo-demo.info", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim tNuevo As New ToExecute("nuevo-demo.net", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim tEjemplo As New ToExecute("ejemplo-demo.com", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim cli As Net.Sockets.TcpClient = Reter()
+        Try
+            ForAll.ExecutorAgent.AddTask(tAntiguo)
+            ForAll.ExecutorAgent.AddTask(tNuevo)
+            ForAll.ExecutorAgent.AddTask(tEjemplo)
+            Assert.IsTrue(Esperar(Function() tAntiguo.Estado = TipoEstado.Ejecutando, 10))
+            ft.lvPending.SelectedItems.Clear()
+            tEjemplo.ItemInListView.Selected = True
+            ft.buCancelTask.PerformClick()
+            Assert.AreEqual(TipoEstado.Cancelada, tEjemplo.Estado)
+            Assert.AreEqual(TipoEstado.Pendiente, tNuevo.Estado)
+            ft.buCancelTasks.PerformClick()
+            Assert.AreEqual(TipoEstado.Cancelada, tNuevo.Estado)
+        Finally
+            Soltar(cli)
+            EsperarExecutor(thAntes)
+        End Try
+        Assert.AreEqual(TipoEstado.Error, tAntiguo.Estado)
+        Assert.AreEqual("ok", Entorno.Filas("SELECT estado FROM {0}t3 AS t WHERE dominio='nuevo-demo.net'").Rows(0)(0))
+
+        ' O menú da lista reintenta a que fallou
+        Dim iErros As Integer = ft.lvErrores.Items.Count
+        thAntes = ForAll.thThreadingUpdate
+        ft.lvPending.SelectedItems.Clear()
+        tAntiguo.ItemInListView.Selected = True
+        ft.cmLv.Show(ft.lvPending, 5, 5)
+        ft.tsmiRetry.PerformClick()
+        ft.cmLv.Close()
+        EsperarExecutor(thAntes)
+        Assert.AreEqual(iErros + 1, ft.lvErrores.Items.Count)
+
+        ft.tsmiClean.PerformClick()
+        Assert.AreEqual(0, ft.lvPending.Items.Count)
+    End Sub
+
+    <Test, Order(5)>
+    Public Sub CancelarTodasAsPendentes_CompletaasComoCanceladas()
+        Seleccionar("nuevo-demo.net", "marca-demo.eu")
+        frm.rbLockAct.Checked = True
+        ForAll.actLogin.SavePendingTasks(False)
+        Assert.AreEqual(2, ForAll.actLogin.GetPendingTasks.Count)
+
+        frmMain.tsmiCancelAll.PerformClick()
+
+        Assert.AreEqual(0, ForAll.actLogin.GetPendingTasks.Count)
+        Assert.AreEqual(2, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE TipoOrden=3 AND pendiente=0 AND errores='Cancelado por el usuario' AND Domain IN ('nuevo-demo.net','marca-demo.eu')").Rows.Count)
+        Assert.AreEqual(solviLia.My.Resources.Translates.No_hay_acciones_pendientes, frmMain.tsbPendingTasks.Text)
+    End Sub
+
+#End Region
+
+#Region "Regras"
+
+    <Test, Order(10)>
+    Public Sub ValoresDNS_ReemprazoServidoresBorradoEBaleiro()
+        Dim p As New Pendings
+        p.Add("ejemplo-demo.com", TipoCambio.DNSs, TipoAccion.DNSReplace, 0, Lkv("ns2.demo-dns.example", "ns9.demo-dns.example"))
+        p.Add("nuevo-demo.net", TipoCambio.DNSs, TipoAccion.DNSServers, 0, Lkv("Dns1", "a.demo-dns.example", "Dns3", "c.demo-dns.example"))
+        p.Add("marca-demo.eu", TipoCambio.DNSs, TipoAccion.DNSDelete, 0, Lkv("Delete", True))
+        p.Add("marca-demo.eu", TipoCambio.DNSs, TipoAccion.DNSReplace, 0, Lkv("ns1.demo-dns.example", "z.demo-dns.example"))
+        p.Add("tienda-demo.es", TipoCambio.DNSs, TipoAccion.DNSDelete, 0, Lkv("Delete", True))
+        Dim enviados As Dictionary(Of String, Object) = Envios(p)
+
+        Assert.AreEqual({"Dns1=ns1.demo-dns.example", "Dns2=ns9.demo-dns.example"}, Servidores(enviados("ejemplo-demo.com")))
+        Assert.AreEqual({"Dns1=a.demo-dns.example", "Dns2=ns2.demo-dns.example"}, Servidores(enviados("nuevo-demo.net")))
+        Assert.AreEqual({"Dns1=z.demo-dns.example", "Dns2="}, Servidores(enviados("marca-demo.eu")))
+        ' Todo baleiro: ExecuteAll non o manda e complétao co motivo
+        Assert.IsFalse(enviados.ContainsKey("tienda-demo.es"))
+        StringAssert.StartsWith("No se ha añadido al ejecutor por carecer de valores", Entorno.Filas("SELECT errores FROM {0}Tasks AS t WHERE Domain='tienda-demo.es' AND TipoAccion=2 ORDER BY Id DESC").Rows(0)(0))
+    End Sub
+
+    <Test, Order(11)>
+    Public Sub ValoresContactos_OTecnicoClonaOAdministradorConOsSeusCambios()
+        Dim p As New Pendings
+        p.Add("asociacion-demo.org", TipoCambio.Contactos, TipoAccion.ContactAdmin, 0, Lkv("AdminPhone", "+34.982999999", "AdminFax", ForAll.k_DeleteValue))
+        p.Add("asociacion-demo.org", TipoCambio.Contactos, TipoAccion.ContactTech, 0, Lkv("TechCloneAdminData", TriState.True))
+        Dim valores As Serializing.ListKeyValue = Envios(p)("asociacion-demo.org")
+
+        Assert.AreEqual(24, valores.Count)
+        Assert.AreEqual("Xoán", valores.GetValue("AdminFirstName", Nothing))
+        Assert.AreEqual("+34.982999999", valores.GetValue("AdminPhone", Nothing))
+        Assert.AreEqual("", valores.GetValue("AdminFax", Nothing))
+        Assert.AreEqual("Xoán", valores.GetValue("TechFirstName", Nothing))
+        Assert.AreEqual("+34.982999999", valores.GetValue("TechPhone", Nothing))
+        Assert.AreEqual("", valores.GetValue("TechFax", Nothing))
+        Assert.IsFalse(valores.ContainsKey("RegistrantFirstName"))
+    End Sub
+
+    <Test, Order(12)>
+    Public Sub Executor_ResultadoVerdadeiroFalsoETexto()
+        Dim tVerdade As ToExecute = Executar1(New ToExecute("ejemplo-demo.com", TipoCambio.Whois, Lkv("Whois", True), New List(Of Integer)))
+        Assert.AreEqual(TipoEstado.Finalizada, tVerdade.Estado)
+
+        Dim strPassword As String = ForAll.actLogin.Password
+        Dim tFalso As ToExecute
+        ForAll.actLogin.Password = "mala"
+        Try
+            tFalso = Executar1(New ToExecute("ejemplo-demo.com", TipoCambio.Whois, Lkv("Whois", True), New List(Of Integer)))
+        Finally
+            ForAll.actLogin.Password = strPassword
+        End Try
+        Assert.AreEqual(TipoEstado.Error, tFalso.Estado)
+        Assert.AreEqual(solviLia.My.Resources.Translates.Error_simple, UltimoErro())
+
+        Dim tTexto As ToExecute = Executar1(New ToExecute("ejemplo-demo.com", TipoCambio.NicHandles, Lkv("Admin", "ABC1-ESNIC"), New List(Of Integer)))
+        Assert.AreEqual(TipoEstado.Error, tTexto.Estado)
+        Assert.AreEqual(solviLia.My.Resources.Translates.Error_simple & " Los identificadores NIC solo se usan en dominios .es.", UltimoErro())
+    End Sub
+
+    <Test, Order(13)>
+    Public Sub Serializado_IdaEVoltaConTiposEGardadoNaTarefa()
+        Dim l As Serializing.ListKeyValue = Lkv("texto", "a" & vbTab & "b" & vbLf & "O'Brien 100%", "si", True, "anos", 3, "tri", TriState.UseDefault, "nada", Nothing, "cartos", 1.5D)
+        Dim volta As Serializing.ListKeyValue = Serializing.DeSerializeListKeyValue(Serializing.SerializeListKeyValue(l))
+        Assert.AreEqual(l.Count, volta.Count)
+        For i As Integer = 0 To l.Count - 1
+            Assert.AreEqual(l(i).Key, volta(i).Key)
+            Assert.AreEqual(l(i).Value, volta(i).Value)
+            If l(i).Value IsNot Nothing Then Assert.AreEqual(l(i).Value.GetType, volta(i).Value.GetType)
+        Next
+
+        ForAll.k_SaveSerialized = True
+        Try
+            Dim p As Pending = ForAll.actLogin.GetPendingTask("marca-demo.eu", TipoCambio.Autos, TipoAccion.Autos, False)
+            p.Values = Lkv("Auto", True, "years", 3, "metodoId", 13, "tipoId", 4)
+            p.Save()
+            Reconectar()
+            Assert.IsTrue(ForAll.actLogin.HasTasks("marca-demo.eu"))
+            Dim cargada As Pending = ForAll.actLogin.GetPendingTask("marca-demo.eu", TipoCambio.Autos, TipoAccion.Autos, True)
+            Assert.AreEqual(3, cargada.Values.GetValue("years", Nothing))
+            Assert.IsInstanceOf(Of Boolean)(cargada.Values.GetValue("Auto", Nothing))
+            ForAll.actLogin.RemovePendingTask(cargada)
+        Finally
+            ForAll.k_SaveSerialized = False
+        End Try
+    End Sub
+
+#End Region
+
+    <Test, Order(99)>
+    Public Sub Sair_GardaAsPendentesQueSeCarganNoSeguinteLoginEFaiACopia()
+        Seleccionar("nuevo-demo.net")
+        frm.rbLockDes.Checked = True
+        Assert.AreEqual(0, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count)
+        Dim dtCopia As Date = ForAll.actLogin.LastBackup
+
+        frmMain.Close()
+        Desligar()
+        Assert.IsTrue(Esperar(Function() Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count = 1))
+        Entorno.EsperarFio(ForAll.thThreadingBackup)
+        Assert.Greater(New LoginInfo("demo", "demo").LastBackup, dtCopia)
+
+        Reconectar()
+        Assert.IsTrue(ForAll.actLogin.HasTasks("nuevo-demo.net"))
+        ForAll.actLogin.RemovePendingTasks()
+    End Sub
+
+#Region "Axudas"
+
+    ''' <summary>
+    ''' Agarda a que se cumpra a condición deixando que as xanelas atendan as chamadas doutros fíos.
+    ''' </summary>
+    Private Shared Function Esperar(cond As Func(Of Boolean), Optional iSegundos As Integer = 60) As Boolean
+        Dim fin As Date = Now.AddSeconds(iSegundos)
+        Do Until cond()
+            If Now > fin Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    Private Shared Function Lkv(ParamArray ao() As Object) As Serializing.ListKeyValue
+        Dim l As New Serializing.ListKeyValue
+        For i As Integer = 0 To ao.Length - 1 Step 2
+            l.Add(CStr(ao(i)), ao(i + 1))
+        Next
+        Return l
+    End Function
+
+    Private Function Fila(strDominio As String) As ListViewItem
+        Return frm.lvResults.Items.Cast(Of ListViewItem).First(Function(it) it.Text = strDominio)
+    End Function
+
+    ''' <summary>
+    ''' Selecciona os dominios na lista e solta o rato sobre ela, como o usuario.
+    ''' </summary>
+    Private Sub Seleccionar(ParamArray asDominios() As String)
+        For Each it As ListViewItem In frm.lvResults.Items
+            it.Selected = asDominios.Contains(it.Text)
+        Next
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.lvResults, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Novo login co diálogo; agarda a que remate a carga das tarefas pendentes, que avisa á xanela.
+    ''' </summary>
+    Private Shared Sub Reconectar()
+        Dim bCargadas As Boolean = False
+        Dim h As Utils.LoadedPendingTasksEventHandler = Sub() bCargadas = True
+        AddHandler Utils.LoadedPendingTasks, h
+        Try
+            Entorno.Conectar(False)
+            Assert.IsTrue(Esperar(Function() bCargadas), "non rematou a carga das pendentes")
+        Finally
+            RemoveHandler Utils.LoadedPendingTasks, h
+        End Try
+    End Sub
+
+    Private Function Tarefas() As frmTasks
+        ForAll.ExecutorAgent.ShowForm()
+        Return CType(Utils.GetOpenForm("frmTasks"), frmTasks)
+    End Function
+
+    Private Function UltimoErro() As String
+        Dim lv As ListView = Tarefas().lvErrores
+        Return lv.Items(lv.Items.Count - 1).SubItems(3).Text
+    End Function
+
+    ''' <summary>
+    ''' Retén o servizo cunha petición sen rematar: as chamadas seguintes agardan ata Soltar, como
+    ''' cun servizo lento.
+    ''' </summary>
+    Private Shared Function Reter() As Net.Sockets.TcpClient
+        Dim cli As New Net.Sockets.TcpClient("127.0.0.1", Entorno.k_Porto)
+        Dim b() As Byte = Text.Encoding.ASCII.GetBytes("POST / HTTP/1.1" & vbCrLf & "Host: 127.0.0.1" & vbCrLf & "Content-Length: 10" & vbCrLf & vbCrLf)
+        cli.GetStream.Write(b, 0, b.Length)
+        Threading.Thread.Sleep(300)
+        Return cli
+    End Function
+
+    Private Shared Sub Soltar(cli As Net.Sockets.TcpClient)
+        Dim b() As Byte = Text.Encoding.ASCII.GetBytes("0123456789")
+        cli.GetStream.Write(b, 0, b.Length)
+        cli.GetStream.ReadByte()
+        cli.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Executar pendentes como o menú (sen a pregunta) e agardar ata que a base local se actualiza.
+    ''' Mentres o servizo está retido ningunha tarefa remata antes de que ExecuteAll as entregue.
+    ''' </summary>
+    Private Sub Executar()
+        Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
+        Tarefas()
+        Dim cli As Net.Sockets.TcpClient = Reter()
+        Try
+            frmMain.bwExecutor.RunWorkerAsync(True)
+            Assert.IsTrue(Esperar(Function() Not frmMain.bwExecutor.IsBusy), "ExecuteAll non rematou")
+        Finally
+            Soltar(cli)
+        End Try
+        EsperarExecutor(thAntes)
+    End Sub
+
+    Private Function Executar1(t As ToExecute) As ToExecute
+        Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
+        Tarefas()
+        ForAll.ExecutorAgent.AddTask(t)
+        EsperarExecutor(thAntes)
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Remata cando o executor baleirou a lista e a actualización da base local "ao final" acabou.
+    ''' </summary>
+    Private Sub EsperarExecutor(thAntes As Threading.Thread)
+        Assert.IsTrue(Esperar(Function() ForAll.thThreadingUpdate IsNot thAntes AndAlso Not ForAll.thThreadingUpdate.IsAlive AndAlso Not frmMain.bwExecutor.IsBusy), "o executor non rematou")
+    End Sub
+
+    ''' <summary>
+    ''' O que ExecuteAll lle entrega ao executor para cada dominio, sen executalo: queda detrás
+    ''' dunha tarefa que agarda polo servizo retido e cancélase. As pendentes quedan completadas.
+    ''' </summary>
+    Private Function Envios(p As Pendings) As Dictionary(Of String, Object)
+        Dim ret As New Dictionary(Of String, Object)
+        Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
+        Dim ft As frmTasks = Tarefas()
+        Dim tAntiguo As New ToExecute("antiguo-demo.info", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim cli As Net.Sockets.TcpClient = Reter()
+        Try
+            ForAll.ExecutorAgent.AddTask(tAntiguo)
+            Assert.IsTrue(Esperar(Function() tAntiguo.Estado = TipoEstado.Ejecutando, 10))
+            p.ExecuteAll()
+            For Each it As ListViewItem In ft.lvPending.Items
+                Dim t As ToExecute = it.Tag
+                If t.Estado = TipoEstado.Pendiente Then ret(t.Domain) = t.Values
+            Next
+        Finally
+            ForAll.ExecutorAgent.CancelTasks()
+            Soltar(cli)
+            EsperarExecutor(thAntes)
+            p.RemoveAll()
+        End Try
+        Return ret
+    End Function
+
+    Private Shared Function Servidores(o As Object) As String()
+        Return CType(o, List(Of DNSChange)).Select(Function(d) d.DNS & "=" & d.Server).ToArray
+    End Function
+
+#End Region
+
+End Class
