@@ -541,10 +541,13 @@ Module Utils
 #End Region
 
 #Region "Events"
+  Private oLogFile As New Object
   Public Event WriteToLog(ByVal strText As String, ByVal info As MsgBoxStyle)
   Public Sub WriteLog(ByVal strMsg As String, Optional bAllwaysWrite As Boolean = False, Optional info As MsgBoxStyle = MsgBoxStyle.Information)
     Dim strLogFile As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData.Substring(0, My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Log.inf"
-    File.AppendAllText(strLogFile, Now.ToShortDateString & " " & Now.ToShortTimeString & vbTab & System.Enum.GetName(GetType(MsgBoxStyle), info) & vbTab & strMsg & vbNewLine)
+    SyncLock oLogFile
+      File.AppendAllText(strLogFile, Now.ToShortDateString & " " & Now.ToShortTimeString & vbTab & System.Enum.GetName(GetType(MsgBoxStyle), info) & vbTab & strMsg & vbNewLine)
+    End SyncLock
     If ForAll.Log OrElse bAllwaysWrite Then
       RaiseEvent WriteToLog(strMsg, info)
       Console.WriteLine(vbTab & strMsg)

@@ -52,12 +52,18 @@ Public Class Entorno
     ''' Login polo diálogo do programa (frmLoginExt, botón Aceptar), con táboas actualizadas se se pide.
     ''' </summary>
     Public Shared Function Conectar(Optional bActualizar As Boolean = True) As solviLia.LoginInfo
+        Dim evCargadas As New Threading.ManualResetEvent(False)
+        Dim dlgCargadas As solviLia.Utils.LoadedPendingTasksEventHandler = Sub() evCargadas.Set()
+        AddHandler solviLia.Utils.LoadedPendingTasks, dlgCargadas
         Using frm As New solviLia.frmLoginExt
             frm.txLogin.Text = "demo"
             frm.txPassword.Text = "demo"
             frm.Show()
             frm.buAccept.PerformClick()
         End Using
+        ' As tarefas pendentes cárganse nun fío: espérase a que remate, coma o programa.
+        evCargadas.WaitOne(30000)
+        RemoveHandler solviLia.Utils.LoadedPendingTasks, dlgCargadas
         If bActualizar Then
             solviLia.ForAll.actLogin.UpdateTables()
             EsperarFio(solviLia.ForAll.thThreadingUpdate)

@@ -61,11 +61,12 @@ Public Class InicioTests
         Dim iId As Integer = ForAll.DH.Conexion.ExecuteInsert(String.Format("INSERT INTO {0}Tasks (Domain, TipoOrden, TipoAccion) VALUES('tienda-demo.es', 3, {1})", login.Token, CInt(Tasks.TipoAccion.Lock)))
         ForAll.DH.Conexion.ExecuteNonQuery(String.Format("INSERT INTO {0}TasksValues SELECT {1},'Lock','True'", login.Token, iId))
         login = Entorno.Conectar(False)
+        Dim tsk As Tasks.Pending = Nothing
         For i As Integer = 1 To 100
-            If login.GetPendingTasks.Count > 0 Then Exit For
+            tsk = login.GetPendingTask("tienda-demo.es", XmlRpc.TipoCambio.Bloqueos, Tasks.TipoAccion.Lock, True)
+            If tsk IsNot Nothing Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Dim tsk As Tasks.Pending = login.GetPendingTask("tienda-demo.es", XmlRpc.TipoCambio.Bloqueos, Tasks.TipoAccion.Lock, True)
         Assert.IsNotNull(tsk)
         Assert.AreEqual("True", tsk.Values.GetValue("Lock", Nothing))
         login.RemovePendingTasks()
