@@ -36,8 +36,9 @@ Partial Public Class LoginInfo
             eBackup = BackupType.Exit
         End If
 
-        dtLastUpdate = Utils.SafeCDate(Utils2.ReadOptionRegistry(Login, "LastUpdate", ""))
-        dtLastBackup = Utils.SafeCDate(Utils2.ReadOptionRegistry(Login, "LastBackup", ""))
+        ' The dates are written in the invariant culture, whatever the language in force.
+        Date.TryParse(CStr(Utils2.ReadOptionRegistry(Login, "LastUpdate", "")), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtLastUpdate)
+        Date.TryParse(CStr(Utils2.ReadOptionRegistry(Login, "LastBackup", "")), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtLastBackup)
         ReloadEtiquetas()
     End Sub
 

@@ -329,7 +329,7 @@ Partial Public Class LoginInfo
         End Get
         Set(value As Date)
             dtLastUpdate = value
-            Utils2.UpdateOptionRegistry(Login, "LastUpdate", dtLastUpdate.ToString, Nothing)
+            Utils2.UpdateOptionRegistry(Login, "LastUpdate", dtLastUpdate.ToString(Globalization.CultureInfo.InvariantCulture), Nothing)
         End Set
     End Property
     Public Property LastBackup As Date
@@ -338,7 +338,7 @@ Partial Public Class LoginInfo
         End Get
         Set(value As Date)
             dtLastBackup = value
-            Utils2.UpdateOptionRegistry(Login, "LastBackup", dtLastBackup.ToString, Nothing)
+            Utils2.UpdateOptionRegistry(Login, "LastBackup", dtLastBackup.ToString(Globalization.CultureInfo.InvariantCulture), Nothing)
         End Set
     End Property
 
@@ -357,6 +357,7 @@ Partial Public Class LoginInfo
     End Sub
 
     Private Sub ExecuteUpdateTables()
+        If eBackup = BackupType.Before Then ExecuteBackupTables()
         SetCursorWait(Nothing)
         GC.Collect()
         WriteLog(My.Resources.Translates.Iniciando_la_actualizacion_de_las_tablas, True, MsgBoxStyle.OkOnly)

@@ -58,7 +58,9 @@ Public Class MDIMain
 
     Friend Sub ShowLogin(bAutoConnect As Boolean)
         ' Both flags are reset before the running-thread prompts, so declining a prompt leaves
-        ' them false until the next login.
+        ' them false until the next login. A cancelled login gives back the loaded state.
+        Dim actLoginBefore As LoginInfo = ForAll.actLogin
+        Dim bLoadedTasksBefore As Boolean = bLoadedTasks
         bLoadedTasks = False
         bOpenActions = False
         If Not ForAll.thThreadingUpdate Is Nothing AndAlso ForAll.thThreadingUpdate.ThreadState = System.Threading.ThreadState.Running Then
@@ -96,6 +98,12 @@ Public Class MDIMain
             End
         Else
             Me.StatusStrip.Visible = Me.tsmiStatusBar.Checked
+        End If
+        If ForAll.actLogin Is actLoginBefore Then
+            bLoadedTasks = bLoadedTasksBefore
+        ElseIf actLoginBefore IsNot Nothing Then
+            ' The previous login's windows close (the actions window once its save has ended).
+            CloseForms(frmLoginExt)
         End If
 
         'Refresh language and form
@@ -253,10 +261,8 @@ Public Class MDIMain
     End Sub
 
     Private Sub MDIMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Pending tasks are saved here only when no actions window is open.
-        If Utils.GetOpenForm(IIf(ForAll.ReleaseVersion, "frmActions", "frmActionsWithInfo")) Is Nothing Then
-            ForAll.actLogin.SavePendingTasks(False)
-        End If
+        ' Every pending task is saved before the backup on exit, an open actions window or not.
+        ForAll.actLogin.SavePendingTasks(False)
         If ForAll.actLogin.Backup = LoginInfo.BackupType.Exit AndAlso
             Not ForAll.actLogin Is Nothing Then
             RemoveHandler Utils.ChangeStatusLabel, AddressOf UpdateStatusStrip
@@ -341,7 +347,17 @@ Public Class MDIMain
     End Sub
 
     Private Sub bwExecutor_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwExecutor.RunWorkerCompleted
-
+        ' Only tsslStart_Click disables tsslStart: a run of the pending tasks leaves all this alone.
+        If Me.tsslStart.Enabled Then Exit Sub
+        If e.Cancelled Then
+            Me.tsslStatus.Text = My.Resources.Translates.Proceso_cancelado
+        ElseIf e.Error IsNot Nothing Then
+            Me.tsslStatus.Text = e.Error.Message
+        Else
+            Me.tsslStatus.Text = e.Result.ToString
+        End If
+        Me.tsslStart.Enabled = True
+        Me.tsslCancel.Enabled = False
     End Sub
 
     Private Sub bwExecutor_ProgressChanged(sender As Object, _
@@ -472,24 +488,18 @@ Public Class MDIMain
     End Sub
 
     Public Sub CloseForms(frmToExclude As Object)
-        Dim i As Integer = 0
-        Dim bOverlayForm As Boolean = False
-        ' Keep MDIMain, the excluded form and any form named "overlay" open. Closing a form
-        ' removes it from OpenForms, so i only advances past kept forms. Example: with MDIMain,
-        ' overlay, frmTables and frmLog open and nothing excluded, the limit rises from 1 to 2
-        ' once the overlay is seen, and two forms stay.
-        While My.Application.OpenForms.Count > 1 + IIf(frmToExclude Is Nothing, 0, 1) + IIf(bOverlayForm, 1, 0)
-            If TypeOf My.Application.OpenForms.Item(i) Is MDIMain Then
-                i += 1
-            ElseIf My.Application.OpenForms.Item(i).Name = "overlay" Then
-                bOverlayForm = True
-                i += 1
-            ElseIf Not frmToExclude Is Nothing AndAlso frmToExclude Is My.Application.OpenForms.Item(i) Then
-                i += 1
-            Else
-                My.Application.OpenForms.Item(i).Close()
+        ' Keep MDIMain, the excluded form and any form named "overlay" open. Each other form is
+        ' asked once to close: frmLog and frmTasks hide instead, and stay.
+        For Each frm As Form In My.Application.OpenForms.Cast(Of Form).ToList
+            If Not TypeOf frm Is MDIMain AndAlso frm.Name <> "overlay" AndAlso frm IsNot frmToExclude Then
+                frm.Close()
             End If
-        End While
+        Next
+        ' The actions window closes once its save has ended.
+        Do While Utils.GetOpenForm(IIf(ForAll.ReleaseVersion, "frmActions", "frmActionsWithInfo")) IsNot Nothing
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
     End Sub
 
     'Help

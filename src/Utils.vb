@@ -363,6 +363,9 @@ Module Utils
       If TypeOf frm Is MDIMain Then
         ApplyResources(rso, (CType(frm, MDIMain)).frmShowLog)
         frm.Text = "solviLia! - " & ForAll.actLogin.Login & " [" & My.Application.Info.Version.ToString & "]"
+        ' The resources reset the pending tasks' text: it shows their count again.
+        CType(frm, MDIMain).tsbPendingTasks.Tag = Nothing
+        CType(frm, MDIMain).UpdateToolStripTasks(ForAll.actLogin.GetPendingTasks.Count)
       ElseIf TypeOf frm Is frmTasks Then
         CType(frm, frmTasks).ApplyResources()
       ElseIf TypeOf frm Is frmActions Then

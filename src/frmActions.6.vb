@@ -546,20 +546,24 @@ Partial Public Class frmActions
     End Sub
 
     ''' <summary>
-    ''' Every close is cancelled here first. When no save is running, it starts one and hides the
-    ''' form.
+    ''' A close is cancelled here first. When no save is running, it starts one and hides the
+    ''' form. The close that follows the end of that save goes through.
     ''' </summary>
     Private Sub frmActions_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If bClose AndAlso Not bwSaver.IsBusy Then Exit Sub
         e.Cancel = True
         bClose = True
 
         If bwSaver.IsBusy Then
-            ' Yes only requests cancellation, then lets the form close. No just hides it.
+            ' Yes only requests cancellation, then lets the form close. No hides it while the save runs.
             If MsgBox(My.Resources.Translates.La_pantalla_se_cerrara_Guardar, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 bwSaver.CancelAsync()
                 e.Cancel = False
-            Else
+            ElseIf bwSaver.IsBusy Then
                 Me.Hide()
+            Else
+                ' The save ended while the question was open, so the close goes through.
+                e.Cancel = False
             End If
         Else
             bwSaver.RunWorkerAsync()

@@ -501,11 +501,13 @@ Partial Public Class frmActionsWithInfo
     End Sub
 
     ''' <summary>
-    ''' Closing is always cancelled first. With the saver busy, Yes lets the form close now, and No
-    ''' hides it so RunWorkerCompleted closes it once saving ends. With the saver idle, a save is
-    ''' started and the form hidden.
+    ''' Closing is cancelled first. With the saver busy, Yes lets the form close now, and No
+    ''' hides it so RunWorkerCompleted closes it once saving ends, or closes it if saving has ended.
+    ''' With the saver idle, a save is started and the form hidden. The close that follows the end
+    ''' of the save goes through.
     ''' </summary>
     Private Sub frmActionsWithInfo_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If bClose AndAlso Not bwSaver.IsBusy Then Exit Sub
         e.Cancel = True
         bClose = True
         If bwSaver.IsBusy Then
@@ -513,8 +515,11 @@ Partial Public Class frmActionsWithInfo
             If MsgBox(My.Resources.Translates.La_pantalla_se_cerrara_Guardar, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
                 bwSaver.CancelAsync()
                 e.Cancel = False
-            Else
+            ElseIf bwSaver.IsBusy Then
                 Me.Hide()
+            Else
+                ' The save ended while the question was open, so the close goes through.
+                e.Cancel = False
             End If
         Else
             Me.bwSaver.RunWorkerAsync()

@@ -43,6 +43,8 @@ Public Class frmLoginExt
             frmMain.frmShowLog.MdiParent = frmMain
         End If
 
+        ' The previous login's pending tasks are saved under its own tables before it is replaced.
+        If ForAll.actLogin IsNot Nothing Then ForAll.actLogin.SavePendingTasks(False)
         ForAll.actLogin = newLogin
         If frmMain IsNot Nothing Then AddHandler newLogin.ChangingStatesInTasks, AddressOf frmMain.UpdatePendingTasks
         newLogin.LoadPendingTasks()

@@ -15,27 +15,15 @@ Public Class CambiosTests
     Public Sub Abrir()
         Entorno.Conectar()
         ' Ao abrir, a xanela principal pide o login co seu diálogo: o usuario escribe e acepta.
-        Dim tmLogin As New Timer With {.Interval = 200}
-        AddHandler tmLogin.Tick, Sub()
-                                     Dim frmLogin As frmLoginExt = TryCast(Utils.GetOpenForm("frmLoginExt"), frmLoginExt)
-                                     If frmLogin Is Nothing OrElse Not frmLogin.Visible Then Return
-                                     tmLogin.Stop()
-                                     frmLogin.txLogin.Text = "demo"
-                                     frmLogin.txPassword.Text = "demo"
-                                     frmLogin.buAccept.PerformClick()
-                                 End Sub
-        tmLogin.Start()
         frmMain = New MDIMain
-        frmMain.Show()
-        tmLogin.Dispose()
-        Assert.IsTrue(Esperar(Function() Utils.GetOpenForm("frmActions") IsNot Nothing), "non se abriu a xanela de accións")
-        frm = CType(Utils.GetOpenForm("frmActions"), frmActions)
+        CosDialogos(AddressOf frmMain.Show, "demo")
+        frm = Accions()
     End Sub
 
     <OneTimeTearDown>
     Public Sub Pechar()
         ForAll.k_SaveSerialized = False
-        If Not frmMain.IsDisposed Then frmMain.Close()
+        If Not frmMain.IsDisposed Then CosDialogos(AddressOf frmMain.Close, Nothing)
         Desligar()
         Esperar(Function() ForAll.thThreadingBackup Is Nothing OrElse Not ForAll.thThreadingBackup.IsAlive)
     End Sub
@@ -267,13 +255,13 @@ Public Class CambiosTests
         Seleccionar("nuevo-demo.net")
         frm.rbLockDes.Checked = True
         Assert.AreEqual(0, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count)
-        Dim dtCopia As Date = ForAll.actLogin.LastBackup
 
-        frmMain.Close()
+        CosDialogos(AddressOf frmMain.Close, Nothing)
         Desligar()
-        Assert.IsTrue(Esperar(Function() Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count = 1))
+        ' Gardada ao pechar, coa xanela de accións aberta, e xa na copia de seguridade
+        Assert.AreEqual(1, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count)
         Entorno.EsperarFio(ForAll.thThreadingBackup)
-        Assert.Greater(New LoginInfo("demo", "demo").LastBackup, dtCopia)
+        Assert.AreEqual(1, Entorno.Filas("SELECT * FROM bck_{0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count)
 
         Reconectar()
         Assert.IsTrue(ForAll.actLogin.HasTasks("nuevo-demo.net"))

@@ -56,6 +56,35 @@ Public Class InicioTests
     End Sub
 
     <Test>
+    Public Sub Datas_LenseComoSeEscribironEnCalqueraIdioma()
+        Dim login As LoginInfo = Entorno.Conectar(False)
+        Dim ciAntes As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim dtCopia As New Date(2026, 12, 13, 10, 11, 12)
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("gl-ES")
+            login.LastBackup = dtCopia
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Assert.AreEqual(dtCopia, New LoginInfo("demo", "demo").LastBackup)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciAntes
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub CopiaAntesDeActualizar_FaiseCadaActualizarBD()
+        Dim login As LoginInfo = Entorno.Conectar(False)
+        login.Backup = LoginInfo.BackupType.Before
+        Try
+            Dim dtAntes As Date = login.LastBackup
+            login.UpdateTables()
+            Entorno.EsperarFio(ForAll.thThreadingUpdate)
+            Assert.Greater(login.LastBackup, dtAntes)
+        Finally
+            login.Backup = LoginInfo.BackupType.Exit
+        End Try
+    End Sub
+
+    <Test>
     Public Sub TarefasPendentes_CarganseNoLogin()
         Dim login As LoginInfo = Entorno.Conectar(False)
         Dim iId As Integer = ForAll.DH.Conexion.ExecuteInsert(String.Format("INSERT INTO {0}Tasks (Domain, TipoOrden, TipoAccion) VALUES('tienda-demo.es', 3, {1})", login.Token, CInt(Tasks.TipoAccion.Lock)))

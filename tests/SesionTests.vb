@@ -1,0 +1,117 @@
+Imports solviLia
+
+''' <summary>
+''' A sesión na xanela principal que abre CambiosTests: pechar a xanela de accións, conectar de
+''' novo (outra conta ou cancelar), restaurar a copia e o Iniciar da barra de estado.
+''' </summary>
+Partial Public Class CambiosTests
+
+#Region "Sesión"
+
+    <Test, Order(20)>
+    Public Sub PecharAccions_RemataDespoisDeGardar()
+        Assert.IsTrue(Esperar(Function() Not frm.bwSaver.IsBusy))
+        frm.Close()
+        Assert.IsTrue(Esperar(Function() Utils.GetOpenForm("frmActions") Is Nothing, 10), "a xanela de accións non se pechou")
+        frmMain.tsbActions.PerformClick()
+        frm = Accions()
+    End Sub
+
+    <Test, Order(21)>
+    Public Sub LoginCancelado_AccionsSegueAbrindo()
+        Dim actAntes As LoginInfo = ForAll.actLogin
+        CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, Nothing)
+        Assert.AreSame(actAntes, ForAll.actLogin)
+        CosDialogos(AddressOf frm.Close, Nothing)
+        Assert.IsTrue(Esperar(Function() Utils.GetOpenForm("frmActions") Is Nothing, 10))
+
+        CollectionAssert.IsEmpty(CosDialogos(AddressOf frmMain.tsbActions.PerformClick, Nothing))
+        frm = Accions()
+    End Sub
+
+    <Test, Order(22)>
+    Public Sub LoginDoutraConta_AXanelaDeAccionsAmosaOsSeusDominios()
+        CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "otra")
+        Assert.AreEqual("otra", ForAll.actLogin.Login)
+        Assert.IsTrue(Esperar(Function() DominiosDasAccions() = "otra-empresa.com", 30), "quedan os dominios da outra conta")
+
+        CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "demo")
+        Assert.IsTrue(Esperar(Function() DominiosDasAccions().Split(","c).Length = 6, 30))
+        frm = Accions()
+    End Sub
+
+    <Test, Order(23)>
+    Public Sub Restaurar_PolMenuPechaAsXanelasEConectaDeNovo()
+        frmMain.tsmiBackup.PerformClick()
+        Assert.IsTrue(Esperar(Function() Not ForAll.thThreadingBackup.IsAlive))
+        ForAll.actLogin.RemovePendingTasks()
+        Tarefas()
+        frmMain.tsmiLog.PerformClick()
+        Dim actAntes As LoginInfo = ForAll.actLogin
+
+        ' A mensaxe de fin da restauración e despois o login
+        Assert.AreEqual(1, CosDialogos(AddressOf frmMain.tsmiRestore.PerformClick, "demo").Count)
+        Assert.AreNotSame(actAntes, ForAll.actLogin)
+        frm = Accions()
+    End Sub
+
+    <Test, Order(24)>
+    Public Sub Iniciar_CalculaEQuedaDisponibleOutraVez()
+        For Each strTermo As String In {"1", "2"}
+            frmMain.tsslStart.PerformClick()
+            Assert.IsTrue(Esperar(Function() frmMain.tsslStart.Enabled, 10), "Iniciar quedou desactivado")
+            Assert.AreEqual(strTermo, frmMain.tsslStatus.Text)
+            Assert.IsFalse(frmMain.tsslCancel.Enabled)
+        Next
+    End Sub
+
+#End Region
+
+#Region "Axudas da sesión"
+
+    ''' <summary>
+    ''' Fai a acción atendendo os diálogos modais que abra: no de login conecta co usuario dado
+    ''' (contrasinal igual ao usuario) ou, sen usuario, cancela; as mensaxes péchanse e devólvense.
+    ''' </summary>
+    Private Shared Function CosDialogos(accion As Action, strUsuario As String) As List(Of String)
+        Dim lMensaxes As New List(Of String)
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToArray()
+                                    Dim frmLogin As frmLoginExt = TryCast(f, frmLoginExt)
+                                    If frmLogin Is Nothing Then
+                                        lMensaxes.Add(f.Text)
+                                        f.Close()
+                                    ElseIf strUsuario Is Nothing Then
+                                        frmLogin.buCancel.PerformClick()
+                                    Else
+                                        frmLogin.txLogin.Text = strUsuario
+                                        frmLogin.txPassword.Text = strUsuario
+                                        frmLogin.buAccept.PerformClick()
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            accion()
+        Finally
+            tm.Dispose()
+        End Try
+        Return lMensaxes
+    End Function
+
+    ''' <summary>A xanela de accións que abre o programa, cando xa se ve.</summary>
+    Private Function Accions() As frmActions
+        Assert.IsTrue(Esperar(Function() Utils.GetOpenForm("frmActions") IsNot Nothing AndAlso Utils.GetOpenForm("frmActions").Visible), "non se abriu a xanela de accións")
+        Return CType(Utils.GetOpenForm("frmActions"), frmActions)
+    End Function
+
+    Private Function DominiosDasAccions() As String
+        Dim f As frmActions = TryCast(Utils.GetOpenForm("frmActions"), frmActions)
+        If f Is Nothing OrElse Not f.Visible Then Return ""
+        Return String.Join(",", f.lvResults.Items.Cast(Of ListViewItem).Select(Function(it) it.Text))
+    End Function
+
+#End Region
+
+End Class
