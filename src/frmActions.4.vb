@@ -257,7 +257,7 @@ Partial Public Class frmActions
         CheackParentFilter(sender)
     End Sub
 
-    Private Sub txForParents_TextChanged(sender As Object, e As System.EventArgs) Handles cbDNS.TextChanged, txContacto.TextChanged, txDominio.TextChanged
+    Private Sub txForParents_TextChanged(sender As Object, e As System.EventArgs) Handles cbDNS.TextChanged, cbDNS.SelectedIndexChanged, txContacto.TextChanged, txDominio.TextChanged
         CheackParentFilter(sender)
     End Sub
 

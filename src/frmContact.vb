@@ -161,7 +161,7 @@ Public Class frmContact
         If e.KeyValue = 186 OrElse _
            e.KeyValue = 220 OrElse _
            e.KeyValue = 222 Then
-            e.Handled = True
+            e.SuppressKeyPress = True
         End If
         Console.WriteLine(e.KeyValue & vbTab & CInt(e.KeyCode))
     End Sub

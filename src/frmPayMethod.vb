@@ -85,10 +85,10 @@ Public Class frmPayMethod
             Dim sValue As String = My.Resources.Translates.distintValues
             Dim sExtra As String = My.Resources.Translates.distintValues
             For Each dr As DataRow In dt.Rows
-                If dt.Rows(0)(0) <> sValue Then
+                If CStr(dt.Rows(0)(0)) <> sValue Then
                     If sValue = Nothing Then sValue = CStr(dt.Rows(0)(0)) Else sValue = My.Resources.Translates.distintValues : Exit For
                 End If
-                If dt.Rows(0)(1) <> sExtra Then
+                If CStr(dt.Rows(0)(1)) <> sExtra Then
                     If sExtra = Nothing Then sExtra = CStr(dt.Rows(0)(1)) Else sExtra = My.Resources.Translates.distintValues : Exit For
                 End If
             Next

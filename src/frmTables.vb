@@ -149,8 +149,7 @@ Public Class frmTables
                 Case 1 ' Productos expirados / activos / suspendidos
                     strSelect = "SELECT DISTINCT tabla.dominio, tipo_contratacion, estado FROM " & actLogin.Token & "t1 as Tabla"
                 ' The contact table is joined on any of the four roles, so a domain can give one
-                ' row per distinct contact. The DNS filter in GetFiltro refers to t3, which only
-                ' cases 2, 3 and 4 join.
+                ' row per distinct contact.
                 Case 2, 3 ' Contactos asignados
                     strSelect = "SELECT DISTINCT tabla.dominio, t4.* FROM " & actLogin.Token & "t1 as Tabla INNER JOIN " & actLogin.Token & _
                         "t3 AS t3 ON tabla.dominio=t3.dominio LEFT JOIN " & actLogin.Token & _
@@ -285,7 +284,7 @@ Public Class frmTables
                     ' This gives "(t3.dns1='x' OR t3.dns2='x' ... OR t3.dns12='x')".
                     list.Add("t3.dns" & i & "='" & txDNS.Text.Replace("'", "''") & "'")
                 Next
-                listFiltros.Add("(" & String.Join(" OR ", list.ToArray) & ")")
+                listFiltros.Add(String.Format("tabla.dominio IN (SELECT dominio FROM {0}t3 AS t3 WHERE ({1}))", actLogin.Token, String.Join(" OR ", list.ToArray)))
             End If
         End If
 
@@ -467,7 +466,6 @@ Public Class frmTables
             Dim list As New List(Of String)
             For Each it As ListViewItem In lvResults.CheckedItems
                 list.Add(it.Text)
-                it.Checked = False
             Next
             If Not actLogin.Etiquetas.ContainsKey(itCategorie.Text) Then
                 actLogin.Etiquetas.Add(itCategorie.Text, New List(Of String))
@@ -478,6 +476,10 @@ Public Class frmTables
             ' example, "vip" with a.com and b.es gives "label_vip" = "a.com|b.es".
             UpdateOptionRegistry(actLogin.Login, "label_" & itCategorie.Text, String.Join("|", list.ToArray), Nothing)
             itCategorie.Checked = False
+        Next
+        ' Domains are unchecked only after every label has used them.
+        For Each it As ListViewItem In lvResults.CheckedItems
+            it.Checked = False
         Next
 
         RefreshEtiquetas()
@@ -608,7 +610,7 @@ Public Class frmTables
                     objValues = ValuesForContact(it.Text) ' iterate for only usable contacts
                     bAdd = (objValues.count > 0)
             End Select
-            If bAdd Then ForAll.ExecutorAgent.AddTask(New Tasks.ToExecute(it.Text, eType, objValues, Nothing))
+            If bAdd Then ForAll.ExecutorAgent.AddTask(New Tasks.ToExecute(it.Text, eType, objValues, New List(Of Integer)))
             it.Checked = False
         Next
     End Sub
@@ -758,9 +760,9 @@ Public Class frmTables
             listItems.Add(item.Text)
         Next
 
-        ' CType between enums keeps the underlying number: Admin 0, AuxBilling 1, Registrant 2,
-        ' Tech 3. The current Tag is passed in so the previous edit is shown again.
-        Dim objContact As Contact = frmItems.Show(CType([Enum].Parse(GetType(ContactType), sender.name.replace("buContact", Nothing)), Tasks.TipoAccion), sender.tag, listItems, 0)
+        ' The button's name gives the role: "buContactAuxBilling" opens ContactBilling. The
+        ' current Tag is passed in so the previous edit is shown again.
+        Dim objContact As Contact = frmItems.Show(CType([Enum].Parse(GetType(Tasks.TipoAccion), sender.name.replace("buContact", "Contact").replace("Aux", Nothing)), Tasks.TipoAccion), sender.tag, listItems, 0)
         ' On cancel the previous Tag is kept.
         If objContact Is Nothing Then Return
 

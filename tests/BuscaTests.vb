@@ -256,6 +256,62 @@ Public Class BuscaTests
         End Using
     End Sub
 
+    <Test>
+    Public Sub Taboas_FiltroDeDNSPorTerminacion()
+        Using frm As New frmTables
+            frm.Show()
+            frm.cbMostrar.SelectedIndex = 0
+            frm.txDNS.Text = "dns1.hospedaxe.example"
+            SenMensaxes(AddressOf frm.buMostrar.PerformClick)
+            Assert.IsTrue(frm.chkDNS.Checked)
+            CollectionAssert.AreEqual({"asociacion-demo.org"}, Dominios(frm.lvResults))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub Taboas_BotonDoTecnicoAbreOContactoTecnico()
+        Dim nome As String = Nothing
+        Using frm As New frmTables
+            frm.Show()
+            frm.cbMostrar.SelectedIndex = 0
+            SenMensaxes(AddressOf frm.buMostrar.PerformClick)
+            frm.lvResults.Items(0).Checked = True
+            frm.tcActions.SelectedTab = frm.tpContacts
+            Entorno.NoDialogo(Of frmContact)(AddressOf frm.buContactTech.PerformClick, Sub(fc)
+                                                                                          nome = fc.txFirstName.Text
+                                                                                          fc.Close()
+                                                                                      End Sub)
+        End Using
+        Assert.AreEqual("Martín", nome)
+    End Sub
+
+    <Test>
+    Public Sub Taboas_AsignarDuasEtiquetasGardaOsDominiosEnAmbas()
+        Try
+            Using frm As New frmTables
+                frm.Show()
+                frm.cbMostrar.SelectedIndex = 0
+                SenMensaxes(AddressOf frm.buMostrar.PerformClick)
+                For Each it As ListViewItem In frm.lvResults.Items
+                    it.Checked = {"ejemplo-demo.com", "tienda-demo.es"}.Contains(it.Text)
+                Next
+                frm.tcActions.SelectedTab = frm.tpEtiquetas
+                For Each strEtiqueta As String In {"proba_a", "proba_b"}
+                    frm.txCategorieNew.Text = strEtiqueta
+                    frm.buCategorieAdd.PerformClick()
+                Next
+                frm.buExecuteEtiquetas.PerformClick()
+            End Using
+            Dim l As New LoginInfo("demo", "demo")
+            CollectionAssert.AreEquivalent({"ejemplo-demo.com", "tienda-demo.es"}, l.Etiquetas("proba_a"))
+            CollectionAssert.AreEquivalent({"ejemplo-demo.com", "tienda-demo.es"}, l.Etiquetas("proba_b"))
+        Finally
+            Utils2.DelOptionRegistry("demo", "label_proba_a", Nothing)
+            Utils2.DelOptionRegistry("demo", "label_proba_b", Nothing)
+            actLogin.ReloadEtiquetas()
+        End Try
+    End Sub
+
     <TestCase("tipo_contacto", 1011L, "registrante,administrativo,facturación")>
     <TestCase("tipo_contacto", 110L, "administrativo,soporte")>
     <TestCase("estado", "ACT", "Activo")>

@@ -173,6 +173,45 @@ Public Class CambiosTests
         Assert.AreEqual(solviLia.My.Resources.Translates.No_hay_acciones_pendientes, frmMain.tsbPendingTasks.Text)
     End Sub
 
+    <Test, Order(6)>
+    Public Sub MetodoDePago_DominiosQuePaganDistintoAbrenCoMarcadorEQuedanNaCola()
+        Seleccionar("marca-demo.eu", "nuevo-demo.net")
+        frm.tcActions.SelectedTab = frm.tpOtras
+        Dim strTipo As String = Nothing
+        Entorno.NoDialogo(Of frmPayMethod)(AddressOf frm.buAutoPayMethod.PerformClick, Sub(fp)
+                                                                                          strTipo = fp.cbTipoFormaPago.Text
+                                                                                          fp.cbTipoFormaPago.SelectByKey(2)
+                                                                                          fp.cbMetodoPago.SelectByKey(11)
+                                                                                          fp.buOK.PerformClick()
+                                                                                      End Sub)
+        Assert.AreEqual(solviLia.My.Resources.Translates.distintValues, strTipo)
+        For Each strDominio As String In {"marca-demo.eu", "nuevo-demo.net"}
+            Assert.AreEqual(11, ForAll.actLogin.GetPendingTask(strDominio, TipoCambio.Autos, TipoAccion.Autos, True).Values.GetValue("metodoId", Nothing))
+        Next
+        frm.buDelTasks.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Despois das regras, que contan cos servidores de ejemplo-demo.com e nuevo-demo.net.
+    ''' </summary>
+    <Test, Order(20)>
+    Public Sub Taboas_ExecutarDNSChegaAoServizoPorCadaDominioMarcado()
+        frmMain.tsbTables.PerformClick()
+        Dim ft As frmTables = CType(Utils.GetOpenForm("frmTables"), frmTables)
+        ft.cbMostrar.SelectedIndex = 4
+        ft.buMostrar.PerformClick()
+        For Each it As ListViewItem In ft.lvResults.Items
+            it.Checked = {"ejemplo-demo.com", "nuevo-demo.net"}.Contains(it.Text)
+        Next
+        ft.chkDNSServers.Checked = True
+        ft.txDNSChange1.Text = "ns1.nuevo-dns.example"
+        ft.buDNSAdd.PerformClick()
+        ft.flpDNSs.Controls("txDNSChange2").Text = "ns2.nuevo-dns.example"
+        Executar(AddressOf ft.buExecuteDNS.PerformClick)
+        ft.Close()
+        Assert.AreEqual(2, Entorno.Filas("SELECT * FROM {0}t3 AS t WHERE dns1='ns1.nuevo-dns.example' AND dns2='ns2.nuevo-dns.example' AND dominio IN ('ejemplo-demo.com','nuevo-demo.net')").Rows.Count)
+    End Sub
+
 #End Region
 
 #Region "Regras"
@@ -188,7 +227,7 @@ Public Class CambiosTests
         Dim enviados As Dictionary(Of String, Object) = Envios(p)
 
         Assert.AreEqual({"Dns1=ns1.demo-dns.example", "Dns2=ns9.demo-dns.example"}, Servidores(enviados("ejemplo-demo.com")))
-        Assert.AreEqual({"Dns1=a.demo-dns.example", "Dns2=ns2.demo-dns.example"}, Servidores(enviados("nuevo-demo.net")))
+        Assert.AreEqual({"Dns1=a.demo-dns.example", "Dns2=ns2.demo-dns.example", "Dns3=c.demo-dns.example"}, Servidores(enviados("nuevo-demo.net")))
         Assert.AreEqual({"Dns1=z.demo-dns.example", "Dns2="}, Servidores(enviados("marca-demo.eu")))
         ' Todo baleiro: ExecuteAll non o manda e complétao co motivo
         Assert.IsFalse(enviados.ContainsKey("tienda-demo.es"))
@@ -362,15 +401,16 @@ Public Class CambiosTests
     End Sub
 
     ''' <summary>
-    ''' Executar pendentes como o menú (sen a pregunta) e agardar ata que a base local se actualiza.
-    ''' Mentres o servizo está retido ningunha tarefa remata antes de que ExecuteAll as entregue.
+    ''' Executar pendentes como o menú (sen a pregunta), ou facer a acción dada, e agardar ata que a
+    ''' base local se actualiza. Mentres o servizo está retido ningunha tarefa remata antes de que
+    ''' ExecuteAll (ou a acción) as entregue.
     ''' </summary>
-    Private Sub Executar()
+    Private Sub Executar(Optional accion As Action = Nothing)
         Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
         Tarefas()
         Dim cli As Net.Sockets.TcpClient = Reter()
         Try
-            frmMain.bwExecutor.RunWorkerAsync(True)
+            If accion Is Nothing Then frmMain.bwExecutor.RunWorkerAsync(True) Else accion()
             Assert.IsTrue(Esperar(Function() Not frmMain.bwExecutor.IsBusy), "ExecuteAll non rematou")
         Finally
             Soltar(cli)

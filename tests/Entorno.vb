@@ -75,6 +75,26 @@ Public Class Entorno
         If th IsNot Nothing Then Assert.IsTrue(th.Join(60000), "o fío non rematou")
     End Sub
 
+    ''' <summary>
+    ''' Fai a acción, que abre un diálogo modal do tipo dado, e pásalle o diálogo a ler cando se
+    ''' amosa; ler debe pechalo ou aceptalo.
+    ''' </summary>
+    Public Shared Sub NoDialogo(Of T As Form)(abrir As Action, ler As Action(Of T))
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                If f Is Nothing OrElse Not f.Visible Then Return
+                                tm.Stop()
+                                ler(f)
+                            End Sub
+        tm.Start()
+        Try
+            abrir()
+        Finally
+            tm.Dispose()
+        End Try
+    End Sub
+
     Public Shared Function Filas(strSql As String) As DataTable
         Return solviLia.ForAll.DH.Conexion.GetTable(String.Format(strSql, solviLia.ForAll.actLogin.Token), "t", False)
     End Function

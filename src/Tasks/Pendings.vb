@@ -402,10 +402,6 @@ NextDomain:
                     dnsActuales.Add(New DNSChange("Dns" & J, strCurDNS, False))
                 End If
             Next
-            If dnsActuales.Count = 0 Then
-                Return dnsActuales
-            End If
-            'Tengo DNSs
             If curDict.ContainsKey(TipoAccion.DNSReplace) Then
                 Dim tskReplace As Pending = curDict(TipoAccion.DNSReplace)
                 For Each dnsItem As DNSChange In dnsActuales
@@ -421,6 +417,8 @@ NextDomain:
             If curDict.ContainsKey(TipoAccion.DNSServers) Then
                 Dim tskServers As Pending = curDict(TipoAccion.DNSServers)
                 For Each kv As Serializing.KeyValue In tskServers.Values
+                    ' A slot the domain does not have yet is added, so every server set is sent.
+                    If Not dnsActuales.Exists(Function(d) d.DNS = kv.Key) Then dnsActuales.Add(New DNSChange(kv.Key, Nothing, False))
                     For Each dnsItem As DNSChange In dnsActuales
                         ' Keys in the servers task name a slot such as "Dns3" and are matched
                         ' against DNS, not against the current server.
