@@ -8,7 +8,7 @@ Partial Public Class CambiosTests
 
 #Region "Sesión"
 
-    <Test, Order(20)>
+    <Test, Order(30)>
     Public Sub PecharAccions_RemataDespoisDeGardar()
         Assert.IsTrue(Esperar(Function() Not frm.bwSaver.IsBusy))
         frm.Close()
@@ -17,7 +17,7 @@ Partial Public Class CambiosTests
         frm = Accions()
     End Sub
 
-    <Test, Order(21)>
+    <Test, Order(31)>
     Public Sub LoginCancelado_AccionsSegueAbrindo()
         Dim actAntes As LoginInfo = ForAll.actLogin
         CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, Nothing)
@@ -29,7 +29,7 @@ Partial Public Class CambiosTests
         frm = Accions()
     End Sub
 
-    <Test, Order(22)>
+    <Test, Order(32)>
     Public Sub LoginDoutraConta_AXanelaDeAccionsAmosaOsSeusDominios()
         CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "otra")
         Assert.AreEqual("otra", ForAll.actLogin.Login)
@@ -40,7 +40,7 @@ Partial Public Class CambiosTests
         frm = Accions()
     End Sub
 
-    <Test, Order(23)>
+    <Test, Order(33)>
     Public Sub Restaurar_PolMenuPechaAsXanelasEConectaDeNovo()
         frmMain.tsmiBackup.PerformClick()
         Assert.IsTrue(Esperar(Function() Not ForAll.thThreadingBackup.IsAlive))
@@ -55,7 +55,7 @@ Partial Public Class CambiosTests
         frm = Accions()
     End Sub
 
-    <Test, Order(24)>
+    <Test, Order(34)>
     Public Sub Iniciar_CalculaEQuedaDisponibleOutraVez()
         For Each strTermo As String In {"1", "2"}
             frmMain.tsslStart.PerformClick()
