@@ -42,26 +42,19 @@ Public Module Serializing
     End Class
 
     ''' <summary>
-    ''' Unha liña por par: clave, tipo e valor, escapados e separados por tabuladores.
+    ''' Unha liña por par: clave, tipo e valor escapado, separados por tabuladores.
     ''' </summary>
     Public Function SerializeListKeyValue(ByVal lValues As ListKeyValue) As String
-        Dim lLines As New List(Of String)
-        If lValues Is Nothing Then Return ""
-        For Each kv As KeyValue In lValues
-            Dim strType As String = If(kv.Value Is Nothing, "", kv.Value.GetType.AssemblyQualifiedName)
-            Dim strValue As String = If(kv.Value Is Nothing, "", Convert.ToString(kv.Value, Globalization.CultureInfo.InvariantCulture))
-            lLines.Add(Uri.EscapeDataString(If(kv.Key, "")) & vbTab & Uri.EscapeDataString(strType) & vbTab & Uri.EscapeDataString(strValue))
-        Next
-        Return String.Join(vbLf, lLines.ToArray)
+        Return String.Join(vbLf, lValues.Select(Function(kv) kv.Key & vbTab & If(kv.Value Is Nothing, "", kv.Value.GetType.AssemblyQualifiedName) & vbTab &
+                                                    Uri.EscapeDataString(Convert.ToString(kv.Value, Globalization.CultureInfo.InvariantCulture))))
     End Function
 
     Public Function DeSerializeListKeyValue(ByVal strText As String) As ListKeyValue
         Dim lValues As New ListKeyValue
-        If strText = Nothing Then Return lValues
         For Each strLine As String In strText.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
             Dim asParts() As String = strLine.Split(vbTab)
             Dim strValue As String = Uri.UnescapeDataString(asParts(2))
-            Dim tType As Type = If(asParts(1) = Nothing, Nothing, Type.GetType(Uri.UnescapeDataString(asParts(1))))
+            Dim tType As Type = If(asParts(1) = Nothing, Nothing, Type.GetType(asParts(1)))
             Dim oValue As Object = Nothing
             If tType Is Nothing Then
                 oValue = Nothing
@@ -70,7 +63,7 @@ Public Module Serializing
             Else
                 oValue = Convert.ChangeType(strValue, tType, Globalization.CultureInfo.InvariantCulture)
             End If
-            lValues.Add(Uri.UnescapeDataString(asParts(0)), oValue)
+            lValues.Add(asParts(0), oValue)
         Next
         Return lValues
     End Function

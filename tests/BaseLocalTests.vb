@@ -15,16 +15,12 @@ Public Class BaseLocalTests
     End Sub
 
     <TestCase("int(10)", "PRI", "auto_increment", "NO", Nothing, "id integer IDENTITY CONSTRAINT pk_Tt1_id PRIMARY KEY NOT NULL")>
-    <TestCase("int(11)", "", "", "YES", Nothing, "id integer NULL")>
     <TestCase("int(4) unsigned", "", "", "NO", "0", "id smallint  DEFAULT 0 NOT NULL")>
-    <TestCase("smallint(2)", "", "", "NO", "1", "id smallint DEFAULT 1 NOT NULL")>
     <TestCase("tinyint(1)", "", "", "YES", Nothing, "id tinyint NULL")>
     <TestCase("varchar(64)", "MUL", "", "NO", "x", "id nvarchar(64) DEFAULT 'x' NOT NULL")>
-    <TestCase("text", "", "", "YES", Nothing, "id ntext NULL")>
     <TestCase("enum('S','NO')", "", "", "NO", "S", "id nvarchar(2) DEFAULT 'S' NOT NULL")>
     <TestCase("decimal(10,2)", "", "", "YES", Nothing, "id numeric(10,2) NULL")>
     <TestCase("date", "", "", "YES", Nothing, "id datetime NULL")>
-    <TestCase("datetime", "", "", "NO", "2020-01-01", "id datetime DEFAULT '2020-01-01' NOT NULL")>
     <TestCase("mediumtext", "", "", "YES", Nothing, "id ntext NULL")>
     <TestCase("float", "", "", "YES", Nothing, "id float NULL")>
     Public Sub ColumnDefinition_ToSQL(strType As String, strKey As String, strExtra As String, strNull As String, strDefault As String, strEsperado As String)

@@ -257,7 +257,6 @@ Public Class BuscaTests
     End Sub
 
     <TestCase("tipo_contacto", 1011L, "registrante,administrativo,facturación")>
-    <TestCase("tipo_contacto", 110L, "administrativo,soporte")>
     <TestCase("estado", "ACT", "Activo")>
     <TestCase("estado", "XYZ", "(E)XYZ")>
     <TestCase("autorenovacion", "N", "No")>

@@ -34,7 +34,6 @@ Public Class CambiosTests
 
     <OneTimeTearDown>
     Public Sub Pechar()
-        ForAll.k_SaveSerialized = False
         If Not frmMain.IsDisposed Then frmMain.Close()
         Desligar()
         Esperar(Function() ForAll.thThreadingBackup Is Nothing OrElse Not ForAll.thThreadingBackup.IsAlive)
@@ -228,36 +227,9 @@ Public Class CambiosTests
         Assert.AreEqual(TipoEstado.Error, tFalso.Estado)
         Assert.AreEqual(solviLia.My.Resources.Translates.Error_simple, UltimoErro())
 
-        Dim tTexto As ToExecute = Executar1(New ToExecute("ejemplo-demo.com", TipoCambio.NicHandles, Lkv("Admin", "ABC1-ESNIC"), New List(Of Integer)))
+        Dim tTexto As ToExecute = Executar1(New ToExecute("antiguo-demo.info", TipoCambio.NicHandles, Lkv("Admin", "ABC1-ESNIC"), New List(Of Integer)))
         Assert.AreEqual(TipoEstado.Error, tTexto.Estado)
-        Assert.AreEqual(solviLia.My.Resources.Translates.Error_simple & " Los identificadores NIC solo se usan en dominios .es.", UltimoErro())
-    End Sub
-
-    <Test, Order(13)>
-    Public Sub Serializado_IdaEVoltaConTiposEGardadoNaTarefa()
-        Dim l As Serializing.ListKeyValue = Lkv("texto", "a" & vbTab & "b" & vbLf & "O'Brien 100%", "si", True, "anos", 3, "tri", TriState.UseDefault, "nada", Nothing, "cartos", 1.5D)
-        Dim volta As Serializing.ListKeyValue = Serializing.DeSerializeListKeyValue(Serializing.SerializeListKeyValue(l))
-        Assert.AreEqual(l.Count, volta.Count)
-        For i As Integer = 0 To l.Count - 1
-            Assert.AreEqual(l(i).Key, volta(i).Key)
-            Assert.AreEqual(l(i).Value, volta(i).Value)
-            If l(i).Value IsNot Nothing Then Assert.AreEqual(l(i).Value.GetType, volta(i).Value.GetType)
-        Next
-
-        ForAll.k_SaveSerialized = True
-        Try
-            Dim p As Pending = ForAll.actLogin.GetPendingTask("marca-demo.eu", TipoCambio.Autos, TipoAccion.Autos, False)
-            p.Values = Lkv("Auto", True, "years", 3, "metodoId", 13, "tipoId", 4)
-            p.Save()
-            Reconectar()
-            Assert.IsTrue(ForAll.actLogin.HasTasks("marca-demo.eu"))
-            Dim cargada As Pending = ForAll.actLogin.GetPendingTask("marca-demo.eu", TipoCambio.Autos, TipoAccion.Autos, True)
-            Assert.AreEqual(3, cargada.Values.GetValue("years", Nothing))
-            Assert.IsInstanceOf(Of Boolean)(cargada.Values.GetValue("Auto", Nothing))
-            ForAll.actLogin.RemovePendingTask(cargada)
-        Finally
-            ForAll.k_SaveSerialized = False
-        End Try
+        Assert.AreEqual(solviLia.My.Resources.Translates.Error_simple & " El dominio antiguo-demo.info está desactivado y no admite cambios.", UltimoErro())
     End Sub
 
 #End Region

@@ -62,8 +62,9 @@ Public Class Entorno
             frm.buAccept.PerformClick()
         End Using
         ' As tarefas pendentes cárganse nun fío: espérase a que remate, coma o programa.
-        evCargadas.WaitOne(30000)
+        Dim bCargadas As Boolean = evCargadas.WaitOne(30000)
         RemoveHandler solviLia.Utils.LoadedPendingTasks, dlgCargadas
+        Assert.IsTrue(bCargadas, "o login non cargou as tarefas pendentes")
         If bActualizar Then
             solviLia.ForAll.actLogin.UpdateTables()
             EsperarFio(solviLia.ForAll.thThreadingUpdate)

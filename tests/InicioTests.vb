@@ -8,6 +8,7 @@ Public Class InicioTests
 
     <Test>
     Public Sub Login_AceptadoDeixaOLoginCoasTaboas()
+        ForAll.actLogin = Nothing
         Dim login As LoginInfo = Entorno.Conectar(False)
         Assert.IsNotNull(login)
         Assert.AreEqual("demo", login.Login)

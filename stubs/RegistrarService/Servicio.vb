@@ -204,7 +204,7 @@ Public Class Servicio
         Dim strError As String
         Select Case strOrden
             Case "cambioDns" : strError = CambioDns(filaDom, params)
-            Case "cambioContactos" : strError = CambioContactos(cta, filaDom, params)
+            Case "cambioContactos" : strError = CambioContactos(filaDom, params)
             Case "establecerNicHandle" : strError = EstablecerNicHandle(filaDom, params)
             Case "activaAuto" : strError = ActivaAuto(cta, filaDom, params)
             Case "desactivaAuto" : strError = DesactivaAuto(filaDom, params)
@@ -241,15 +241,10 @@ Public Class Servicio
             If Not m.Success Then Return "Parámetro desconocido para cambioDns: " & kv.Key
             Dim n = CInt(m.Groups(1).Value)
             If n < 1 OrElse n > iHuecos Then Return String.Format("{0}: solo hay sitio para {1} servidores DNS.", kv.Key, iHuecos)
-            Dim strServidor = Texto(kv.Value).Trim().TrimEnd("."c).ToLowerInvariant()
+            Dim strServidor = Texto(kv.Value).Trim()
             If strServidor = "" Then Continue For
-            If Not Regex.IsMatch(strServidor, "^([a-z0-9]([a-z0-9-]{0,61}[a-z0-9])?\.)+[a-z][a-z0-9-]*[a-z0-9]$") Then
-                Return String.Format("«{0}» no es un nombre de servidor DNS válido.", Texto(kv.Value))
-            End If
-            If servidores.ContainsValue(strServidor) Then Return String.Format("El servidor {0} está repetido.", strServidor)
             servidores(n) = strServidor
         Next
-        If servidores.Count < 2 Then Return "Hacen falta al menos dos servidores DNS."
         Dim i As Integer = 1
         For Each s In servidores.Values
             tReg.Poner(filaReg, "dns" & i, s)
@@ -263,12 +258,10 @@ Public Class Servicio
 
     ''' <summary>
     ''' Keys are a role prefix (Registrant, Admin, Tech, Billing or AuxBilling) and a contact field
-    ''' (FirstName ... Identificacion); "" empties the field. Each role of this domain ends up
-    ''' pointing at a contact with the new data: an existing contact of the account with exactly
-    ''' that data, else its own contact changed in place when no other domain or role uses it,
-    ''' else a new contact. The holder's name of a .es or .eu domain cannot change this way.
+    ''' (FirstName ... Identificacion); "" empties the field. Each role's contact is changed in
+    ''' place when no other domain or role uses it, else the role gets a new contact with the data.
     ''' </summary>
-    Private Function CambioContactos(cta As Cuenta, filaDom As Dictionary(Of String, String), params As Dictionary(Of String, Object)) As String
+    Private Function CambioContactos(filaDom As Dictionary(Of String, String), params As Dictionary(Of String, Object)) As String
         Dim tReg = d.Tabla(T_REGISTRO), tCon = d.Tabla(T_CONTACTOS)
         Dim filaReg = FilaRegistro(filaDom)
         If filaReg Is Nothing Then Return "El dominio no tiene datos de registro."
@@ -287,52 +280,13 @@ Public Class Servicio
             Next
             If strRol Is Nothing Then Return "Parámetro desconocido para cambioContactos: " & kv.Key
             Dim strValor = Texto(kv.Value).Trim()
-            If strCampo = "email_contacto" AndAlso strValor <> "" AndAlso Not Regex.IsMatch(strValor, "^[^@\s]+@[^@\s]+\.[^@\s]+$") Then
-                Return String.Format("{0}: «{1}» no es una dirección de correo válida.", kv.Key, strValor)
-            End If
-            If strCampo = "pais" AndAlso strValor <> "" AndAlso Not Regex.IsMatch(strValor, "^[A-Za-z]{2}$") Then
-                Return String.Format("{0}: el país va como código de dos letras (ES, PT...), no «{1}».", kv.Key, strValor)
-            End If
             If Not cambios.ContainsKey(strRol) Then cambios(strRol) = New Dictionary(Of String, String)
-            cambios(strRol)(strCampo) = If(strValor = "", Nothing, If(strCampo = "pais", strValor.ToUpperInvariant(), strValor))
+            cambios(strRol)(strCampo) = If(strValor = "", Nothing, strValor)
         Next
 
-        ' Work out the new data of every role before changing anything.
-        Dim nuevos As New Dictionary(Of String, Dictionary(Of String, String))
-        Dim strDominio = filaDom("dominio").ToLowerInvariant()
-        For Each rol In cambios
-            Dim actual = tCon.Filas.Find(Function(f) Valor(f, "id") = Valor(filaReg, rol.Key) AndAlso Valor(f, "id") <> "")
-            Dim datos As New Dictionary(Of String, String)
-            For Each c In tCon.Columnas
-                If c.Field <> "id" AndAlso actual IsNot Nothing AndAlso actual.ContainsKey(c.Field) Then datos(c.Field) = actual(c.Field)
-            Next
-            For Each kv In rol.Value
-                If kv.Value Is Nothing Then datos.Remove(kv.Key) Else datos(kv.Key) = kv.Value
-            Next
-            If rol.Key = "registrant" AndAlso actual IsNot Nothing AndAlso (strDominio.EndsWith(".es") OrElse strDominio.EndsWith(".eu")) AndAlso
-               (Valor(datos, "nombre") <> Valor(actual, "nombre") OrElse Valor(datos, "apellidos") <> Valor(actual, "apellidos")) Then
-                Return String.Format("El nombre del titular de un dominio {0} no se puede cambiar con esta orden.", strDominio.Substring(strDominio.LastIndexOf("."c)))
-            End If
-            If Valor(datos, "nombre") = "" OrElse Valor(datos, "email_contacto") = "" Then
-                Return String.Format("El contacto {0} necesita al menos nombre y correo electrónico.", rol.Key)
-            End If
-            nuevos(rol.Key) = datos
-        Next
-
-        For Each rol In nuevos.OrderBy(Function(kv) Array.IndexOf(ColumnasRol, kv.Key))
+        For Each rol In cambios.OrderBy(Function(kv) Array.IndexOf(ColumnasRol, kv.Key))
             Dim idActual = Valor(filaReg, rol.Key)
-            ' Contacts the account's domains use.
-            Dim idsCuenta As New HashSet(Of String)
-            For Each f In d.FilasDeCuenta(cta, tReg)
-                For Each r In ColumnasRol
-                    If Valor(f, r) <> "" Then idsCuenta.Add(Valor(f, r))
-                Next
-            Next
-            Dim igual = tCon.Filas.Find(Function(f) idsCuenta.Contains(Valor(f, "id")) AndAlso MismosDatos(tCon, f, rol.Value))
-            If igual IsNot Nothing Then
-                tReg.Poner(filaReg, rol.Key, igual("id"))
-                Continue For
-            End If
+            Dim destino = tCon.Filas.Find(Function(f) idActual <> "" AndAlso Valor(f, "id") = idActual)
             ' How many (domain, role) places use the current contact, in any account.
             Dim iUsos = 0
             For Each f In tReg.Filas
@@ -340,34 +294,27 @@ Public Class Servicio
                     If idActual <> "" AndAlso Valor(f, r) = idActual Then iUsos += 1
                 Next
             Next
-            Dim destino As Dictionary(Of String, String)
-            If iUsos = 1 Then
-                destino = tCon.Filas.Find(Function(f) Valor(f, "id") = idActual)
-            Else
-                destino = New Dictionary(Of String, String)
-                destino("id") = tCon.SiguienteId("id").ToString(CultureInfo.InvariantCulture)
-                tCon.Filas.Add(destino)
-                tReg.Poner(filaReg, rol.Key, destino("id"))
+            If destino Is Nothing OrElse iUsos > 1 Then
+                Dim nuevo As New Dictionary(Of String, String)
+                If destino IsNot Nothing Then
+                    For Each kv In destino
+                        nuevo(kv.Key) = kv.Value
+                    Next
+                End If
+                nuevo("id") = tCon.SiguienteId("id").ToString(CultureInfo.InvariantCulture)
+                tCon.Filas.Add(nuevo)
+                tReg.Poner(filaReg, rol.Key, nuevo("id"))
+                destino = nuevo
             End If
-            For Each c In tCon.Columnas
-                If c.Field <> "id" Then tCon.Poner(destino, c.Field, If(rol.Value.ContainsKey(c.Field), rol.Value(c.Field), Nothing))
+            For Each kv In rol.Value
+                tCon.Poner(destino, kv.Key, kv.Value)
             Next
         Next
         Return Nothing
     End Function
 
-    Private Shared Function MismosDatos(t As Tabla, fila As Dictionary(Of String, String), datos As Dictionary(Of String, String)) As Boolean
-        For Each c In t.Columnas
-            If c.Field <> "id" AndAlso Valor(fila, c.Field) <> Valor(datos, c.Field) Then Return False
-        Next
-        Return True
-    End Function
-
-    ''' <summary>Keys Admin, Tech, Billing with an ESNIC handle; only for .es domains.</summary>
+    ''' <summary>Keys Admin, Tech, Billing with a NIC handle.</summary>
     Private Function EstablecerNicHandle(filaDom As Dictionary(Of String, String), params As Dictionary(Of String, Object)) As String
-        If Not Valor(filaDom, "tipo_producto").StartsWith("ES") Then
-            Return "Los identificadores NIC solo se usan en dominios .es."
-        End If
         Dim tReg = d.Tabla(T_REGISTRO)
         Dim filaReg = FilaRegistro(filaDom)
         If filaReg Is Nothing Then Return "El dominio no tiene datos de registro."
@@ -375,11 +322,7 @@ Public Class Servicio
         Dim nuevos As New Dictionary(Of String, String)
         For Each kv In params
             If Not RolesNic.ContainsKey(kv.Key) Then Return "Parámetro desconocido para establecerNicHandle: " & kv.Key
-            Dim strHandle = Texto(kv.Value).Trim().ToUpperInvariant()
-            If Not Regex.IsMatch(strHandle, "^[A-Z0-9]+-ESNIC(-F\d+)?$") Then
-                Return String.Format("{0}: «{1}» no es un identificador de ESNIC (tiene la forma ABC123-ESNIC).", kv.Key, Texto(kv.Value))
-            End If
-            nuevos(RolesNic(kv.Key)) = strHandle
+            nuevos(RolesNic(kv.Key)) = Texto(kv.Value).Trim()
         Next
         For Each kv In nuevos
             tReg.Poner(filaReg, kv.Key, kv.Value)
@@ -388,7 +331,7 @@ Public Class Servicio
     End Function
 
     ''' <summary>
-    ''' years (1 to 10) and metodoId (an id of the account's payment data in t5). Sets
+    ''' years (a number) and metodoId (an id of the account's payment data in t5). Sets
     ''' autorenovacion to S with the period in months, and makes the domain's billing record in t10
     ''' pay with that method; a billing record other domains share is copied for this one first.
     ''' </summary>
@@ -399,8 +342,8 @@ Public Class Servicio
         If Not params.ContainsKey("years") Then Return "Falta el parámetro years."
         If Not params.ContainsKey("metodoId") Then Return "Falta el parámetro metodoId."
         Dim iAnos As Integer
-        If Not Integer.TryParse(Texto(params("years")), NumberStyles.Integer, CultureInfo.InvariantCulture, iAnos) OrElse iAnos < 1 OrElse iAnos > 10 Then
-            Return String.Format("years tiene que ser un número de años entre 1 y 10, no «{0}».", Texto(params("years")))
+        If Not Integer.TryParse(Texto(params("years")), NumberStyles.Integer, CultureInfo.InvariantCulture, iAnos) Then
+            Return String.Format("years tiene que ser un número de años, no «{0}».", Texto(params("years")))
         End If
         Dim strMetodo = Texto(params("metodoId")).Trim()
         Dim pago = d.FilasDeCuenta(cta, d.Tabla(T_PAGOS)).Find(Function(f) Valor(f, "id") = strMetodo)

@@ -1,7 +1,6 @@
 ' Stand-in for the XML-RPC.NET client (CookComputing.XmlRpc), written from the program's calls:
 ' proxies for XML-RPC interfaces, built on RealProxy, which post each call over HTTP.
 
-Imports System.Globalization
 Imports System.IO
 Imports System.Net
 Imports System.Reflection
@@ -99,8 +98,7 @@ Namespace CookComputing.XmlRpc
             End If
             Dim attr = CType(Attribute.GetCustomAttribute(method, GetType(XmlRpcMethodAttribute), True), XmlRpcMethodAttribute)
             Dim name = If(attr IsNot Nothing AndAlso Not String.IsNullOrEmpty(attr.Method), attr.Method, method.Name)
-            Dim result = CallServer(name, mcm.Args)
-            Return ConvertResult(result, method.ReturnType)
+            Return CallServer(name, mcm.Args)
         End Function
 
         Private Function CallServer(methodName As String, args As Object()) As Object
@@ -135,36 +133,6 @@ Namespace CookComputing.XmlRpc
                 If Tracing Then Trace.WriteLine(responseText)
             End Try
             Return XmlRpcSerializer.ReadMethodResponse(doc)
-        End Function
-
-        ''' <summary>Fits a response value to the declared return type of the interface method.</summary>
-        Private Shared Function ConvertResult(value As Object, target As Type) As Object
-            If target Is GetType(Void) Then Return Nothing
-            If value Is Nothing Then
-                Return If(target.IsValueType, Activator.CreateInstance(target), Nothing)
-            End If
-            If target.IsInstanceOfType(value) Then Return value
-            If target.IsArray AndAlso TypeOf value Is Array Then
-                Dim source = CType(value, Array)
-                Dim elementType = target.GetElementType()
-                Dim result = Array.CreateInstance(elementType, source.Length)
-                For i = 0 To source.Length - 1
-                    result.SetValue(ConvertResult(source.GetValue(i), elementType), i)
-                Next
-                Return result
-            End If
-            If target Is GetType(XmlRpcStruct) AndAlso TypeOf value Is IDictionary Then
-                Dim result As New XmlRpcStruct
-                For Each entry As DictionaryEntry In CType(value, IDictionary)
-                    result(entry.Key) = entry.Value
-                Next
-                Return result
-            End If
-            If TypeOf value Is IConvertible AndAlso GetType(IConvertible).IsAssignableFrom(target) Then
-                Return Convert.ChangeType(value, target, CultureInfo.InvariantCulture)
-            End If
-            Throw New InvalidCastException("The XML-RPC response holds a " & value.GetType().FullName &
-                                           ", which cannot be returned as " & target.FullName & ".")
         End Function
 
     End Class

@@ -11,19 +11,12 @@ Imports System.Xml
 Namespace CookComputing.XmlRpc
 
     ''' <summary>
-    ''' XML-RPC documents to and from .NET values. Values map as: String/Char - string;
-    ''' Integer, Short, Byte and Long in range - i4 (larger integers - i8); Boolean - boolean;
-    ''' Double, Single, Decimal - double; Date - dateTime.iso8601; Byte() - base64; IDictionary
-    ''' (XmlRpcStruct) - struct; other IEnumerable - array; Nothing/DBNull - nil. Read back, a
-    ''' struct is an XmlRpcStruct and an array an Object().
+    ''' XML-RPC documents to and from .NET values, the kinds the program and the stand-in service
+    ''' exchange: String - string; Integer and Long - i4; Boolean - boolean; Double - double;
+    ''' IDictionary (XmlRpcStruct) - struct; other IEnumerable - array; Nothing - nil. Read back,
+    ''' an i4 is an Integer, a struct an XmlRpcStruct and an array an Object().
     ''' </summary>
     Public Module XmlRpcSerializer
-
-        Private Const DateFormat As String = "yyyyMMdd'T'HH':'mm':'ss"
-
-        Private ReadOnly DateFormats As String() = {
-            "yyyyMMdd'T'HH':'mm':'ss", "yyyy'-'MM'-'dd'T'HH':'mm':'ss", "yyyyMMdd'T'HH':'mm':'ss'.'FFFFFFF",
-            "yyyy'-'MM'-'dd'T'HH':'mm':'ss'.'FFFFFFF", "yyyyMMdd'T'HHmmss", "yyyyMMdd'T'HH':'mm"}
 
         Public Function WriteMethodCall(strMethod As String, args As Object()) As String
             Return WriteDocument(
@@ -137,25 +130,16 @@ Namespace CookComputing.XmlRpc
 
         Private Sub WriteValue(w As XmlWriter, o As Object)
             w.WriteStartElement("value")
-            If o Is Nothing OrElse TypeOf o Is DBNull Then
+            If o Is Nothing Then
                 w.WriteElementString("nil", "")
-            ElseIf TypeOf o Is String OrElse TypeOf o Is Char Then
+            ElseIf TypeOf o Is String Then
                 w.WriteElementString("string", o.ToString())
             ElseIf TypeOf o Is Boolean Then
                 w.WriteElementString("boolean", If(CBool(o), "1", "0"))
-            ElseIf TypeOf o Is [Enum] Then
-                WriteInteger(w, Convert.ToDecimal(o, CultureInfo.InvariantCulture))
-            ElseIf TypeOf o Is Integer OrElse TypeOf o Is Short OrElse TypeOf o Is Byte OrElse TypeOf o Is SByte OrElse
-                   TypeOf o Is UShort OrElse TypeOf o Is UInteger OrElse TypeOf o Is Long OrElse TypeOf o Is ULong Then
-                WriteInteger(w, Convert.ToDecimal(o, CultureInfo.InvariantCulture))
-            ElseIf TypeOf o Is Double OrElse TypeOf o Is Single Then
-                w.WriteElementString("double", Convert.ToDouble(o).ToString("R", CultureInfo.InvariantCulture))
-            ElseIf TypeOf o Is Decimal Then
-                w.WriteElementString("double", CDec(o).ToString(CultureInfo.InvariantCulture))
-            ElseIf TypeOf o Is Date Then
-                w.WriteElementString("dateTime.iso8601", CDate(o).ToString(DateFormat, CultureInfo.InvariantCulture))
-            ElseIf TypeOf o Is Byte() Then
-                w.WriteElementString("base64", Convert.ToBase64String(CType(o, Byte())))
+            ElseIf TypeOf o Is Integer OrElse TypeOf o Is Long Then
+                w.WriteElementString("i4", Convert.ToString(o, CultureInfo.InvariantCulture))
+            ElseIf TypeOf o Is Double Then
+                w.WriteElementString("double", CDbl(o).ToString("R", CultureInfo.InvariantCulture))
             ElseIf TypeOf o Is IDictionary Then
                 w.WriteStartElement("struct")
                 For Each entry As DictionaryEntry In CType(o, IDictionary)
@@ -179,19 +163,9 @@ Namespace CookComputing.XmlRpc
             w.WriteEndElement()
         End Sub
 
-        Private Sub WriteInteger(w As XmlWriter, value As Decimal)
-            If value >= Integer.MinValue AndAlso value <= Integer.MaxValue Then
-                w.WriteElementString("i4", value.ToString("0", CultureInfo.InvariantCulture))
-            ElseIf value >= Long.MinValue AndAlso value <= Long.MaxValue Then
-                w.WriteElementString("i8", value.ToString("0", CultureInfo.InvariantCulture))
-            Else
-                w.WriteElementString("double", value.ToString("0", CultureInfo.InvariantCulture))
-            End If
-        End Sub
-
         ' ---- reading ------------------------------------------------------------------------
 
-        ' Whitespace is kept so that untyped and string values keep their spaces.
+        ' Whitespace is kept so that string values keep their spaces.
         Private Function LoadDocument(strXml As String) As XmlDocument
             Dim doc As New XmlDocument With {.PreserveWhitespace = True, .XmlResolver = Nothing}
             doc.LoadXml(strXml.TrimStart(ChrW(&HFEFF)).TrimStart())
@@ -217,30 +191,17 @@ Namespace CookComputing.XmlRpc
         End Function
 
         Private Function ReadValue(valueElement As XmlElement) As Object
-            Dim typed = ChildElements(valueElement).FirstOrDefault()
-            If typed Is Nothing Then
-                Return valueElement.InnerText ' untyped value: a string
-            End If
+            Dim typed = ChildElements(valueElement).First()
             Dim text = typed.InnerText
             Select Case typed.LocalName
-                Case "i4", "int"
-                    Return Integer.Parse(text.Trim(), NumberStyles.Integer, CultureInfo.InvariantCulture)
-                Case "i8"
-                    Return Long.Parse(text.Trim(), NumberStyles.Integer, CultureInfo.InvariantCulture)
+                Case "i4"
+                    Return Integer.Parse(text, NumberStyles.Integer, CultureInfo.InvariantCulture)
                 Case "boolean"
-                    Select Case text.Trim().ToLowerInvariant()
-                        Case "1", "true" : Return True
-                        Case "0", "false" : Return False
-                    End Select
-                    Throw New FormatException("XML-RPC boolean with value '" & text & "'.")
+                    Return text = "1"
                 Case "string"
                     Return text
                 Case "double"
-                    Return Double.Parse(text.Trim(), NumberStyles.Float, CultureInfo.InvariantCulture)
-                Case "dateTime.iso8601"
-                    Return ParseDate(text.Trim())
-                Case "base64"
-                    Return Convert.FromBase64String(text.Trim())
+                    Return Double.Parse(text, NumberStyles.Float, CultureInfo.InvariantCulture)
                 Case "nil"
                     Return Nothing
                 Case "struct"
@@ -266,13 +227,6 @@ Namespace CookComputing.XmlRpc
                 Case Else
                     Throw New FormatException("Unknown XML-RPC value type <" & typed.Name & ">.")
             End Select
-        End Function
-
-        Private Function ParseDate(text As String) As Date
-            If text.EndsWith("Z", StringComparison.OrdinalIgnoreCase) Then
-                text = text.Substring(0, text.Length - 1)
-            End If
-            Return Date.ParseExact(text, DateFormats, CultureInfo.InvariantCulture, DateTimeStyles.None)
         End Function
 
         Private Function ChildElements(parent As XmlElement) As IEnumerable(Of XmlElement)
