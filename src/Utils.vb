@@ -363,9 +363,11 @@ Module Utils
       If TypeOf frm Is MDIMain Then
         ApplyResources(rso, (CType(frm, MDIMain)).frmShowLog)
         frm.Text = "solviLia! - " & ForAll.actLogin.Login & " [" & My.Application.Info.Version.ToString & "]"
-        ' The resources reset the pending tasks' text: it shows their count again.
+        ' The resources reset the pending tasks' text and the dates: they are shown again.
         CType(frm, MDIMain).tsbPendingTasks.Tag = Nothing
         CType(frm, MDIMain).UpdateToolStripTasks(ForAll.actLogin.GetPendingTasks.Count)
+        RaiseChangeStatusLabels(My.UpdateToolStripLabel.Update, ForAll.actLogin.LastUpdate.ToString)
+        RaiseChangeStatusLabels(My.UpdateToolStripLabel.Backup, ForAll.actLogin.LastBackup.ToString)
       ElseIf TypeOf frm Is frmTasks Then
         CType(frm, frmTasks).ApplyResources()
       ElseIf TypeOf frm Is frmActions Then
@@ -398,7 +400,8 @@ Module Utils
   Private Sub ApplyResources(rso As System.ComponentModel.ComponentResourceManager, ctrlPai As Control)
     For Each ctrl As Control In ctrlPai.Controls
       rso.ApplyResources(ctrl, ctrl.Name)
-      If ctrl.Controls IsNot Nothing AndAlso ctrl.Controls.Count > 0 Then
+      ' A status strip holds its progress bar's control, yet its items are what get the texts.
+      If ctrl.Controls IsNot Nothing AndAlso ctrl.Controls.Count > 0 AndAlso Not TypeOf ctrl Is ToolStrip Then
         ApplyResources(rso, ctrl)
       Else
         If TypeOf ctrl Is ToolStrip OrElse TypeOf ctrl Is MenuStrip OrElse TypeOf ctrl Is StatusStrip Then

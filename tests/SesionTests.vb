@@ -42,9 +42,9 @@ Partial Public Class CambiosTests
 
     <Test, Order(33)>
     Public Sub Restaurar_PolMenuPechaAsXanelasEConectaDeNovo()
+        ForAll.actLogin.RemovePendingTasks()
         frmMain.tsmiBackup.PerformClick()
         Assert.IsTrue(Esperar(Function() Not ForAll.thThreadingBackup.IsAlive))
-        ForAll.actLogin.RemovePendingTasks()
         Tarefas()
         frmMain.tsmiLog.PerformClick()
         Dim actAntes As LoginInfo = ForAll.actLogin
