@@ -34,21 +34,7 @@ Public Class BuscaTests
     ''' así un erro da consulta ou unha lista baleira fan fallar a proba en vez de deixala parada.
     ''' </summary>
     Private Shared Sub SenMensaxes(accion As Action, Optional fDialogo As Form = Nothing)
-        Dim lModais As New List(Of String)
-        Dim tm As New Timer With {.Interval = 200}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x IsNot fDialogo).ToArray()
-                                    lModais.Add(f.GetType().Name & ": " & f.Text)
-                                    f.Close()
-                                Next
-                            End Sub
-        tm.Start()
-        Try
-            accion()
-        Finally
-            tm.Dispose()
-        End Try
-        CollectionAssert.IsEmpty(lModais, "mensaxes abertas")
+        CollectionAssert.IsEmpty(Entorno.CosDialogos(accion, Nothing, fDialogo), "mensaxes abertas")
     End Sub
 
     ''' <summary>Selecciona as filas deses dominios e solta o rato, como na lista de resultados.</summary>

@@ -14,15 +14,25 @@ Public Class CambiosTests
     <OneTimeSetUp>
     Public Sub Abrir()
         Entorno.Conectar()
+        ContextoDasXanelas()
         ' Ao abrir, a xanela principal pide o login co seu diálogo: o usuario escribe e acepta.
         frmMain = New MDIMain
-        CosDialogos(AddressOf frmMain.Show, "demo")
+        Entorno.CosDialogos(AddressOf frmMain.Show, "demo")
         frm = Accions()
+    End Sub
+
+    ''' <summary>
+    ''' Os avisos dos BackgroundWorker van ao fío das xanelas, como baixo Application.Run (NUnit
+    ''' repón o contexto en cada proba).
+    ''' </summary>
+    <SetUp>
+    Public Sub ContextoDasXanelas()
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
     End Sub
 
     <OneTimeTearDown>
     Public Sub Pechar()
-        If Not frmMain.IsDisposed Then CosDialogos(AddressOf frmMain.Close, Nothing)
+        If Not frmMain.IsDisposed Then Entorno.CosDialogos(AddressOf frmMain.Close, Nothing)
         Desligar()
         Esperar(Function() ForAll.thThreadingBackup Is Nothing OrElse Not ForAll.thThreadingBackup.IsAlive)
     End Sub
@@ -267,7 +277,7 @@ Public Class CambiosTests
         frm.rbLockDes.Checked = True
         Assert.AreEqual(0, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count)
 
-        CosDialogos(AddressOf frmMain.Close, Nothing)
+        Entorno.CosDialogos(AddressOf frmMain.Close, Nothing)
         Desligar()
         ' Gardada ao pechar, coa xanela de accións aberta, e xa na copia de seguridade
         Assert.AreEqual(1, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1 AND Domain='nuevo-demo.net'").Rows.Count)

@@ -96,6 +96,38 @@ Public Class Entorno
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Fai a acción atendendo os diálogos modais que abra (agás fDialogo): no de login conecta co
+    ''' usuario dado (contrasinal igual ao usuario) ou, sen usuario, cancela; as mensaxes péchanse e
+    ''' devólvense.
+    ''' </summary>
+    Public Shared Function CosDialogos(accion As Action, strUsuario As String, Optional fDialogo As Form = Nothing) As List(Of String)
+        Dim lMensaxes As New List(Of String)
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot fDialogo).ToArray()
+                                    Dim frmLogin As solviLia.frmLoginExt = TryCast(f, solviLia.frmLoginExt)
+                                    If frmLogin Is Nothing Then
+                                        lMensaxes.Add(f.GetType().Name & ": " & f.Text)
+                                        f.Close()
+                                    ElseIf strUsuario Is Nothing Then
+                                        frmLogin.buCancel.PerformClick()
+                                    Else
+                                        frmLogin.txLogin.Text = strUsuario
+                                        frmLogin.txPassword.Text = strUsuario
+                                        frmLogin.buAccept.PerformClick()
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            accion()
+        Finally
+            tm.Dispose()
+        End Try
+        Return lMensaxes
+    End Function
+
     Public Shared Function Filas(strSql As String) As DataTable
         Return solviLia.ForAll.DH.Conexion.GetTable(String.Format(strSql, solviLia.ForAll.actLogin.Token), "t", False)
     End Function

@@ -20,22 +20,22 @@ Partial Public Class CambiosTests
     <Test, Order(31)>
     Public Sub LoginCancelado_AccionsSegueAbrindo()
         Dim actAntes As LoginInfo = ForAll.actLogin
-        CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, Nothing)
+        Entorno.CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, Nothing)
         Assert.AreSame(actAntes, ForAll.actLogin)
-        CosDialogos(AddressOf frm.Close, Nothing)
+        Entorno.CosDialogos(AddressOf frm.Close, Nothing)
         Assert.IsTrue(Esperar(Function() Utils.GetOpenForm("frmActions") Is Nothing, 10))
 
-        CollectionAssert.IsEmpty(CosDialogos(AddressOf frmMain.tsbActions.PerformClick, Nothing))
+        CollectionAssert.IsEmpty(Entorno.CosDialogos(AddressOf frmMain.tsbActions.PerformClick, Nothing))
         frm = Accions()
     End Sub
 
     <Test, Order(32)>
     Public Sub LoginDoutraConta_AXanelaDeAccionsAmosaOsSeusDominios()
-        CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "otra")
+        Entorno.CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "otra")
         Assert.AreEqual("otra", ForAll.actLogin.Login)
         Assert.IsTrue(Esperar(Function() DominiosDasAccions() = "otra-empresa.com", 30), "quedan os dominios da outra conta")
 
-        CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "demo")
+        Entorno.CosDialogos(AddressOf frmMain.tsbConnect.PerformClick, "demo")
         Assert.IsTrue(Esperar(Function() DominiosDasAccions().Split(","c).Length = 6, 30))
         frm = Accions()
     End Sub
@@ -50,7 +50,7 @@ Partial Public Class CambiosTests
         Dim actAntes As LoginInfo = ForAll.actLogin
 
         ' A mensaxe de fin da restauración e despois o login
-        Assert.AreEqual(1, CosDialogos(AddressOf frmMain.tsmiRestore.PerformClick, "demo").Count)
+        Assert.AreEqual(1, Entorno.CosDialogos(AddressOf frmMain.tsmiRestore.PerformClick, "demo").Count)
         Assert.AreNotSame(actAntes, ForAll.actLogin)
         frm = Accions()
     End Sub
@@ -68,37 +68,6 @@ Partial Public Class CambiosTests
 #End Region
 
 #Region "Axudas da sesión"
-
-    ''' <summary>
-    ''' Fai a acción atendendo os diálogos modais que abra: no de login conecta co usuario dado
-    ''' (contrasinal igual ao usuario) ou, sen usuario, cancela; as mensaxes péchanse e devólvense.
-    ''' </summary>
-    Private Shared Function CosDialogos(accion As Action, strUsuario As String) As List(Of String)
-        Dim lMensaxes As New List(Of String)
-        Dim tm As New Timer With {.Interval = 200}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToArray()
-                                    Dim frmLogin As frmLoginExt = TryCast(f, frmLoginExt)
-                                    If frmLogin Is Nothing Then
-                                        lMensaxes.Add(f.Text)
-                                        f.Close()
-                                    ElseIf strUsuario Is Nothing Then
-                                        frmLogin.buCancel.PerformClick()
-                                    Else
-                                        frmLogin.txLogin.Text = strUsuario
-                                        frmLogin.txPassword.Text = strUsuario
-                                        frmLogin.buAccept.PerformClick()
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Try
-            accion()
-        Finally
-            tm.Dispose()
-        End Try
-        Return lMensaxes
-    End Function
 
     ''' <summary>A xanela de accións que abre o programa, cando xa se ve.</summary>
     Private Function Accions() As frmActions

@@ -67,6 +67,19 @@ Public Class Tabla
         Next
         Return iMax + 1
     End Function
+
+    ''' <summary>Adds a copy of the row (an empty row for Nothing) under the next free number of strField.</summary>
+    Public Function Copiar(fila As Dictionary(Of String, String), strField As String) As Dictionary(Of String, String)
+        Dim nueva As New Dictionary(Of String, String)
+        If fila IsNot Nothing Then
+            For Each kv In fila
+                nueva(kv.Key) = kv.Value
+            Next
+        End If
+        nueva(strField) = SiguienteId(strField).ToString(Globalization.CultureInfo.InvariantCulture)
+        Filas.Add(nueva)
+        Return nueva
+    End Function
 End Class
 
 ''' <summary>

@@ -295,16 +295,8 @@ Public Class Servicio
                 Next
             Next
             If destino Is Nothing OrElse iUsos > 1 Then
-                Dim nuevo As New Dictionary(Of String, String)
-                If destino IsNot Nothing Then
-                    For Each kv In destino
-                        nuevo(kv.Key) = kv.Value
-                    Next
-                End If
-                nuevo("id") = tCon.SiguienteId("id").ToString(CultureInfo.InvariantCulture)
-                tCon.Filas.Add(nuevo)
-                tReg.Poner(filaReg, rol.Key, nuevo("id"))
-                destino = nuevo
+                destino = tCon.Copiar(destino, "id")
+                tReg.Poner(filaReg, rol.Key, destino("id"))
             End If
             For Each kv In rol.Value
                 tCon.Poner(destino, kv.Key, kv.Value)
@@ -355,16 +347,8 @@ Public Class Servicio
         If fac Is Nothing OrElse Valor(fac, "facturacion_detalles_pago_id") <> strMetodo Then
             Dim bCompartida = tDom.Filas.Exists(Function(f) f IsNot filaDom AndAlso Valor(f, "facturacion_id") = strFac)
             If fac Is Nothing OrElse bCompartida Then
-                Dim nueva As New Dictionary(Of String, String)
-                If fac IsNot Nothing Then
-                    For Each kv In fac
-                        nueva(kv.Key) = kv.Value
-                    Next
-                End If
-                nueva("facturacion_id") = tFac.SiguienteId("facturacion_id").ToString(CultureInfo.InvariantCulture)
-                tFac.Filas.Add(nueva)
-                tDom.Poner(filaDom, "facturacion_id", nueva("facturacion_id"))
-                fac = nueva
+                fac = tFac.Copiar(fac, "facturacion_id")
+                tDom.Poner(filaDom, "facturacion_id", fac("facturacion_id"))
             End If
             tFac.Poner(fac, "facturacion_detalles_pago_id", strMetodo)
         End If
