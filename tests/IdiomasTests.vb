@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports solviLia
 Imports solviLia.My.Resources
 
@@ -14,13 +13,13 @@ Public Class IdiomasTests
     ''' </summary>
     <Test>
     Public Sub Ingles_MensaxesEMenusEnInglesEVoltaAoCastelan()
-        Dim ciAntes As CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        Dim ciAntes As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
         Dim rso As New System.ComponentModel.ComponentResourceManager(GetType(MDIMain))
         Try
-            Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("en-US")
+            Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("en-US")
             Assert.AreEqual("No pending actions", Translates.No_hay_acciones_pendientes)
             Assert.AreEqual("&Tools", rso.GetString("tsmiTools.Text"))
-            Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("es-ES")
+            Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("es-ES")
             Assert.AreEqual("No hay acciones pendientes", Translates.No_hay_acciones_pendientes)
             Assert.AreEqual("&Herramientas", rso.GetString("tsmiTools.Text"))
         Finally
