@@ -210,7 +210,9 @@ Public Class Executor
 
             End Try
         End If
+        MutexLock(accesoLista, "accesoLista CancelTask")
         lTask.Remove(t)
+        MutexUnlock(accesoLista, "accesoLista CancelTask")
         ' A task that already finished is removed without being marked cancelled or raising
         ' CanceledTask.
         If t.Estado = TipoEstado.Finalizada Then Exit Sub
@@ -268,8 +270,9 @@ Public Class Executor
             For Each i As Integer In tsk.IdSaved
                 actLogin.RemovePendingTask(i, strResult)
             Next
+            ' A running task that was cancelled has already left the list; the next one stays.
             If lTask.Count > 0 Then
-                lTask.RemoveAt(0)
+                lTask.Remove(tsk)
             End If
             MutexUnlock(accesoLista, "accesoLista ExecuteTask1")
             Console.WriteLine("REMATADO")

@@ -365,7 +365,8 @@ Partial Public Class frmActions
         Catch ex As CancelProccess
 
         Catch ex As Exception
-
+            ' A search that fails is told to the user who asked for it, as a failed query is.
+            If sender IsNot Nothing Then MsgBox(String.Format(Translates.Error_al_cargar_los_datos_, ex.Message), MsgBoxStyle.Critical)
         Finally
             lvResults.EndUpdate()
             ClearMemory()

@@ -71,6 +71,8 @@ Partial Public Class frmActionsWithInfo
       RestartControls() : scActions.Panel2.Enabled = False
     Catch ex As ForAll.CancelProccess
     Catch ex As Exception
+      ' A search that fails is told to the user who asked for it, as a failed query is.
+      If sender IsNot Nothing Then MsgBox(String.Format(My.Resources.Translates.Error_al_cargar_los_datos_, ex.Message), MsgBoxStyle.Critical)
     Finally
       Utils.ClearMemory() : Utils.SetCursorDefault()
     End Try

@@ -144,7 +144,7 @@ Partial Public Class frmActionsWithInfo
                         Case XmlRpc.TipoCambio.Bloqueos 'Lock
                             If dictOrd(fOrden).ContainsKey(Tasks.TipoAccion.Lock) Then
                                 Me.chkLock.Checked = True
-                                Call Me.SetValueToControl(Me.rbAutoAct, Me.rbAutoDes, dictOrd(fOrden)(Tasks.TipoAccion.Lock).Values.GetValue("Lock", False))
+                                Call Me.SetValueToControl(Me.rbLockAct, Me.rbLockDes, dictOrd(fOrden)(Tasks.TipoAccion.Lock).Values.GetValue("Lock", False))
                             Else
                                 Call Me.AddTaskDoDict(dictOrderAndAccions, fOrden, Tasks.TipoAccion.Lock)
                             End If
@@ -152,7 +152,7 @@ Partial Public Class frmActionsWithInfo
                         Case XmlRpc.TipoCambio.Whois
                             If dictOrd(fOrden).ContainsKey(Tasks.TipoAccion.Whois) Then
                                 Me.chkWhois.Checked = True
-                                Call Me.SetValueToControl(Me.rbAutoAct, Me.rbAutoDes, dictOrd(fOrden)(Tasks.TipoAccion.Whois).Values.GetValue("Whois", False))
+                                Call Me.SetValueToControl(Me.rbWhoisAct, Me.rbWhoisDes, dictOrd(fOrden)(Tasks.TipoAccion.Whois).Values.GetValue("Whois", False))
                             Else
                                 Call Me.AddTaskDoDict(dictOrderAndAccions, fOrden, Tasks.TipoAccion.Whois)
                             End If

@@ -2,8 +2,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Window to tick domains and labels and save, per label, the domains that carry it. Domains load
-''' on a worker thread, so every control change made while loading goes through WithLvDo or
-''' ChangingEnableButton.
+''' on a worker thread, so every control change made while loading goes through WithLvDo,
+''' ChangingEnableButton or Invoke.
 ''' </summary>
 Public Class frmClasificacion
     ''' <summary>
@@ -158,8 +158,11 @@ Public Class frmClasificacion
             dt.Dispose()
             WithLvDo(ListView1, TypeAction.AutoResize, ColumnHeaderAutoResizeStyle.HeaderSize)
             WithLvDo(ListView1, TypeAction.Refresh, Nothing)
-            lblRows.Text = CStr(ListView1.Items.Count) + " filas"
+            ' The label belongs to the window's thread, like the list above.
+            Invoke(New MethodInvoker(Sub() lblRows.Text = CStr(ListView1.Items.Count) + " filas"))
         Catch ex As Exception
+            ' A failure is shown, unless the window was closed while loading.
+            If Not IsDisposed Then MsgBox(String.Format(My.Resources.Translates.Error_al_cargar_los_datos_, ex.Message), MsgBoxStyle.Critical)
         Finally
             ClearMemory()
             SetCursorDefault()

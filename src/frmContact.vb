@@ -254,9 +254,10 @@ Public Class frmContact
                                 End If
                             Next
                             strValue = strAux
-                        Else
+                        ElseIf lDataRefact.Count = 1 Then
+                            ' The one matching row gives the field; no rows leave it Nothing, as above.
                             Try
-                                strValue = DB.ConnectionUtils.GetValue(dt.Rows(0).Item(0))
+                                strValue = DB.ConnectionUtils.GetValue(lDataRefact(0).Item(kvFields.Key))
                             Catch ex As Exception
                                 MsgBox(String.Format(My.Resources.Translates.No_se_pueden_modificar_los_datos_del_contacto_tal, dictContacts(eType).Value), MsgBoxStyle.Exclamation)
                                 Throw New Exception

@@ -249,7 +249,7 @@ Public Class frmFiltros
                 End If
                 ' {1} is the t3 column that holds the contact id for the chosen role. It is joined
                 ' to t4.id.
-                oFiltros.Add(String.Format("tabla.dominio IN (SELECT dominio FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON {1}=t4.id WHERE {2}{3} GROUP BY dominio)", ForAll.actLogin.Token, dictTipoContacto(cbContactoTipo.Text), CamposBusquedaDef, String.Format(dictTipoBusqueda(cbContactoFiltro.Text), txContacto.Text.Replace("'", "''"))))
+                oFiltros.Add(String.Format("tabla.dominio IN (SELECT dominio FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON {1}=t4.id WHERE {2} {3} GROUP BY dominio)", ForAll.actLogin.Token, dictTipoContacto(cbContactoTipo.Text), CamposBusquedaDef, String.Format(dictTipoBusqueda(cbContactoFiltro.Text), txContacto.Text.Replace("'", "''"))))
                 lResumenToReturn.Add("Contacto: " & cbContactoTipo.Text & " " & cbContactoFiltro.Text & " '" & txContacto.Text & "'")
             End If
         End If

@@ -80,19 +80,20 @@ Public Class frmPayMethod
         Dim dt As DataTable = DH.Conexion.GetTable(String.Format("SELECT DISTINCT t5.id, t5.idtipo FROM (SELECT t1.* FROM {0}t1 AS t1 INNER JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id WHERE t1.dominio IN ('{1}')) AS t1 LEFT JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id LEFT JOIN {0}t5 AS t5 ON t10.facturacion_detalles_pago_id=t5.id", actLogin.Token, String.Join("','", lOriDomains.Select(Function(d) If(d, "").Replace("'", "''")).ToArray)), "t5", False)
         If dt Is Nothing OrElse dt.Rows.Count = 0 Then Return New KeyValue
         ' Several distinct rows mean the domains do not share one method, which is shown with the
-        ' distintValues marker.
+        ' distintValues marker; a type they all share is kept.
         If dt.Rows.Count > 1 Then
-            Dim sValue As String = My.Resources.Translates.distintValues
-            Dim sExtra As String = My.Resources.Translates.distintValues
+            Dim sValue As String = Nothing
+            Dim sExtra As String = Nothing
             For Each dr As DataRow In dt.Rows
-                If CStr(dt.Rows(0)(0)) <> sValue Then
-                    If sValue = Nothing Then sValue = CStr(dt.Rows(0)(0)) Else sValue = My.Resources.Translates.distintValues : Exit For
+                If CStr(dr(0)) <> sValue Then
+                    If sValue = Nothing Then sValue = CStr(dr(0)) Else sValue = My.Resources.Translates.distintValues
                 End If
-                If CStr(dt.Rows(0)(1)) <> sExtra Then
-                    If sExtra = Nothing Then sExtra = CStr(dt.Rows(0)(1)) Else sExtra = My.Resources.Translates.distintValues : Exit For
+                If CStr(dr(1)) <> sExtra Then
+                    If sExtra = Nothing Then sExtra = CStr(dr(1)) Else sExtra = My.Resources.Translates.distintValues : Exit For
                 End If
             Next
-            Return New KeyValue(sValue, sExtra)
+            ' As for one row: the type (column 1) is the key and the method (column 0) the value.
+            Return New KeyValue(sExtra, sValue)
         Else
             Return New KeyValue(CStr(dt.Rows(0)(1)), dt.Rows(0)(0))
         End If

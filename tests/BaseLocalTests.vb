@@ -23,6 +23,7 @@ Public Class BaseLocalTests
     <TestCase("date", "", "", "YES", Nothing, "id datetime NULL")>
     <TestCase("mediumtext", "", "", "YES", Nothing, "id ntext NULL")>
     <TestCase("float", "", "", "YES", Nothing, "id float NULL")>
+    <TestCase("bigint(20)", "", "", "YES", Nothing, "id ntext NULL")>
     Public Sub ColumnDefinition_ToSQL(strType As String, strKey As String, strExtra As String, strNull As String, strDefault As String, strEsperado As String)
         Dim col As New ColumnDefinition("id", strType, strKey, strDefault, strExtra, strNull)
         Assert.AreEqual(strEsperado, col.ToSQL("Tt1"))

@@ -298,6 +298,20 @@ Public Class BuscaTests
         End Try
     End Sub
 
+    ''' <summary>Con 20 dominios ou máis os campos saen da fila do único que ten ese contacto.</summary>
+    <Test>
+    Public Sub Contacto_VinteDominiosCunSoContactoAmosanOSeu()
+        Dim lDominios As New List(Of String)({"ejemplo-demo.com"})
+        For i As Integer = 1 To 19
+            lDominios.Add("nada" & i & ".com")
+        Next
+        Dim nome As String = Nothing
+        Using frm As New frmContact
+            LerDialogo(frm, Sub() nome = frm.txFirstName.Text, Sub() frm.Show(Tasks.TipoAccion.ContactBilling, Nothing, lDominios))
+        End Using
+        Assert.AreEqual("Carmen", nome)
+    End Sub
+
     <TestCase("tipo_contacto", 1011L, "registrante,administrativo,facturación")>
     <TestCase("estado", "ACT", "Activo")>
     <TestCase("estado", "XYZ", "(E)XYZ")>

@@ -186,6 +186,44 @@ Public Class CambiosTests
             Assert.AreEqual(11, ForAll.actLogin.GetPendingTask(strDominio, TipoCambio.Autos, TipoAccion.Autos, True).Values.GetValue("metodoId", Nothing))
         Next
         frm.buDelTasks.PerformClick()
+
+        ' Dúas tarxetas distintas: o tipo que comparten queda, o método leva o marcador
+        Dim strMetodo As String = Nothing
+        ForAll.DH.Conexion.ExecuteNonQuery(String.Format("UPDATE {0}t10 SET facturacion_detalles_pago_id=14 WHERE facturacion_id=502", ForAll.actLogin.Token))
+        Try
+            Seleccionar("ejemplo-demo.com", "asociacion-demo.org")
+            Entorno.NoDialogo(Of frmPayMethod)(AddressOf frm.buAutoPayMethod.PerformClick, Sub(fp)
+                                                                                              strTipo = fp.cbTipoFormaPago.Text
+                                                                                              strMetodo = fp.cbMetodoPago.Text
+                                                                                              fp.buCancel.PerformClick()
+                                                                                          End Sub)
+        Finally
+            ForAll.DH.Conexion.ExecuteNonQuery(String.Format("UPDATE {0}t10 SET facturacion_detalles_pago_id=12 WHERE facturacion_id=502", ForAll.actLogin.Token))
+        End Try
+        Assert.AreEqual("Tarjeta", strTipo)
+        Assert.AreEqual(solviLia.My.Resources.Translates.distintValues, strMetodo)
+    End Sub
+
+    <Test, Order(7)>
+    Public Sub Executor_CancelarAQueCorreDeixaCorrerAsSeguintes()
+        Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
+        Tarefas()
+        Dim tAntiguo As New ToExecute("antiguo-demo.info", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim tNuevo As New ToExecute("nuevo-demo.net", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim tEjemplo As New ToExecute("ejemplo-demo.com", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim cli As Net.Sockets.TcpClient = Reter()
+        Try
+            ForAll.ExecutorAgent.AddTask(tAntiguo)
+            ForAll.ExecutorAgent.AddTask(tNuevo)
+            ForAll.ExecutorAgent.AddTask(tEjemplo)
+            Assert.IsTrue(Esperar(Function() tAntiguo.Estado = TipoEstado.Ejecutando, 10))
+            ForAll.ExecutorAgent.CancelTask(tAntiguo)
+        Finally
+            Soltar(cli)
+            EsperarExecutor(thAntes)
+        End Try
+        Assert.AreEqual(TipoEstado.Finalizada, tNuevo.Estado)
+        Assert.AreEqual(TipoEstado.Finalizada, tEjemplo.Estado)
     End Sub
 
     ''' <summary>

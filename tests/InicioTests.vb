@@ -90,6 +90,7 @@ Public Class InicioTests
         Dim login As LoginInfo = Entorno.Conectar(False)
         Dim iId As Integer = ForAll.DH.Conexion.ExecuteInsert(String.Format("INSERT INTO {0}Tasks (Domain, TipoOrden, TipoAccion) VALUES('tienda-demo.es', 3, {1})", login.Token, CInt(Tasks.TipoAccion.Lock)))
         ForAll.DH.Conexion.ExecuteNonQuery(String.Format("INSERT INTO {0}TasksValues SELECT {1},'Lock','True'", login.Token, iId))
+        Dim iBaleira As Integer = ForAll.DH.Conexion.ExecuteInsert(String.Format("INSERT INTO {0}Tasks (Domain, TipoOrden, TipoAccion) VALUES('marca-demo.eu', 3, {1})", login.Token, CInt(Tasks.TipoAccion.Lock)))
         login = Entorno.Conectar(False)
         Dim tsk As Tasks.Pending = Nothing
         For i As Integer = 1 To 100
@@ -99,6 +100,12 @@ Public Class InicioTests
         Next
         Assert.IsNotNull(tsk)
         Assert.AreEqual("True", tsk.Values.GetValue("Lock", Nothing))
+        ' A gardada sen valores tamén garda os que se lle poñen despois
+        Dim lValores As New Serializing.ListKeyValue
+        lValores.Add("Lock", True)
+        login.GetPendingTask("marca-demo.eu", XmlRpc.TipoCambio.Bloqueos, Tasks.TipoAccion.Lock, True).Values = lValores
+        login.SavePendingTasks(False)
+        Assert.AreEqual("True", Entorno.Filas("SELECT value FROM {0}TasksValues AS t WHERE TaskId=" & iBaleira).Rows(0)(0))
         login.RemovePendingTasks()
         Assert.AreEqual(0, Entorno.Filas("SELECT * FROM {0}Tasks AS t WHERE pendiente=1").Rows.Count)
     End Sub
@@ -118,13 +125,14 @@ Public Class InicioTests
     End Sub
 
     <Test>
-    Public Sub GetData_PaxinasDe1000Filas()
+    Public Sub GetData_PaxinasDe1000FilasEOCeroNonENulo()
         Dim strDatos As String = IO.Path.Combine(IO.Path.GetTempPath(), "datos-paxinas.xml")
         Dim xDatos = XDocument.Load(IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "datos.xml"))
         Dim xT5 = xDatos.Descendants("tabla").First(Function(t) t.Attribute("nombre").Value = "t5")
         For i As Integer = 1 To 1500
             xT5.Add(New XElement("fila", New XAttribute("id", 1000 + i), New XAttribute("usuario", "demo"), New XAttribute("idtipo", "1"), New XAttribute("alias", "alias " & i)))
         Next
+        xDatos.Descendants("fila").First(Function(f) CStr(f.Attribute("dominio")) = "tienda-demo.es").SetAttributeValue("autorenovacion_periodo", "0")
         xDatos.Save(strDatos)
         Entorno.Parar()
         Try
@@ -133,6 +141,9 @@ Public Class InicioTests
             Dim lFilas As New List(Of String)
             Assert.IsTrue(XmlRpc.XmlRpc.GetData(login, "t5", "demo", lFilas))
             Assert.AreEqual(1504, lFilas.Count)
+            Dim lT1 As New List(Of String)
+            Assert.IsTrue(XmlRpc.XmlRpc.GetData(login, "t1", login.UserId, lT1))
+            StringAssert.EndsWith("'N', 0, 501", lT1.First(Function(f) f.Contains("'tienda-demo.es'")))
         Finally
             Entorno.Parar()
             Entorno.ArrancarServidor(Nothing)

@@ -168,6 +168,7 @@ Public Class Connection
     Public Function FormatQuery(ByVal oVal As Object, Optional ByVal strForceType As String = Nothing, Optional ByVal bAllowNull As Boolean = True) As Object
         ' strForceType must be supplied. An unknown type name throws.
         strForceType = strForceType.ToLower
+        Dim bNoValue As Boolean = oVal Is Nothing OrElse TypeOf oVal Is DBNull
         Select Case strForceType
             Case "string", "system.string"
                 oVal = Utils.SafeCString(oVal, True)
@@ -178,9 +179,9 @@ Public Class Connection
             Case Else : Throw New Exception("IMPLEMENT FORCE TYPE IN FORMATQUERY " & strForceType)
         End Select
 
-        ' In VB this comparison is also true for 0, an empty string and the default date, so those
-        ' become Null as well. With bAllowNull False, execution falls through.
-        If oVal = Nothing Then If bAllowNull Then Return "Null"
+        ' An empty string and the default date become Null as well; a 0 or False becomes Null only
+        ' when no value was given. With bAllowNull False, execution falls through.
+        If oVal = Nothing AndAlso (bNoValue OrElse TypeOf oVal Is String OrElse TypeOf oVal Is Date) Then If bAllowNull Then Return "Null"
 
         If TypeOf (oVal) Is Date Then
             Dim oDate As Date = oVal

@@ -85,7 +85,10 @@ Public Class ColumnDefinition
         ElseIf TypeDH = "float" Then
             strFieldType = TypeDH 'sen lonxitude nin precisión
         Else
+            ' Any other type keeps String as its working type, so its values are stored as text.
             Utils.WriteLog(TypeDH, True, MsgBoxStyle.Information)
+            strFieldType = "ntext"
+            bNeedsQuotes = True
         End If
 
         If strDefault <> Nothing Then

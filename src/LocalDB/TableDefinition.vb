@@ -68,9 +68,10 @@ Public Class TableDefinition
         ForAll.DH.Conexion.ExecuteNonQuery(strSQL)
         ' Identity insert is switched on so copied rows keep their auto-increment values.
         AllowInsertIdentity(True, "bck_" & Token & Name)
-        ' SELECT * relies on both tables having the same column order, which holds because both
-        ' are built from Columns.
-        ForAll.DH.Conexion.ExecuteNonQuery("INSERT INTO bck_" & Token & Name & " SELECT * FROM " & Token & Name)
+        ' With identity insert on, the engine takes explicit values only under a column list, so
+        ' both sides name the columns of Columns.
+        Dim strFields As String = String.Join(", ", Columns.Select(Function(c) c.Field).ToArray)
+        ForAll.DH.Conexion.ExecuteNonQuery("INSERT INTO bck_" & Token & Name & " (" & strFields & ") SELECT " & strFields & " FROM " & Token & Name)
         AllowInsertIdentity(False, "bck_" & Token & Name)
     End Function
     Public Function CreateRestoreInDB() As Boolean
@@ -86,7 +87,8 @@ Public Class TableDefinition
             strSQL = strSQL.Substring(0, strSQL.Length - 4) & ")"
             ForAll.DH.Conexion.ExecuteNonQuery(strSQL)
             AllowInsertIdentity(True, Token & Name)
-            ForAll.DH.Conexion.ExecuteNonQuery("INSERT INTO " & Token & Name & " SELECT * FROM bck_" & Token & Name)
+            Dim strFields As String = String.Join(", ", Columns.Select(Function(c) c.Field).ToArray)
+            ForAll.DH.Conexion.ExecuteNonQuery("INSERT INTO " & Token & Name & " (" & strFields & ") SELECT " & strFields & " FROM bck_" & Token & Name)
             AllowInsertIdentity(False, Token & Name)
         Catch ex As Exception
             ForAll.DH.Conexion.TransactionRollBack()

@@ -95,6 +95,9 @@ Public Class Pending
                             curValues.Add(row("key"), row("value"))
                         End If
                     Next
+                Else
+                    ' A task saved with no values gets an empty list, as a new task does.
+                    curValues = New Serializing.ListKeyValue()
                 End If
             Else
                 Throw New Exception("IT IS NOT POSSIBLE CREATE TASK HERE")

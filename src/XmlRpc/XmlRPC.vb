@@ -163,7 +163,8 @@ carga:
                     For Each Column As ColumnDefinition In actLogin.Tables(strTable).Columns
                         Dim vs = Snapshot.item(Column.Field)
                         'Preparamos os datos para executar no SQL
-                        If TypeOf vs Is DBNull OrElse vs = Nothing Then 'Comprobo se o campo ven no XML
+                        ' A numeric 0 or a False that came in the XML is a value, not a missing field.
+                        If TypeOf vs Is DBNull OrElse vs Is Nothing OrElse (TypeOf vs Is String AndAlso vs = Nothing) Then 'Comprobo se o campo ven no XML
                             If Column.Null Then 'Se non ven, comprobo se pode ter valor Null
                                 vs = "NULL"
                                 GoTo NonTratoOValor
