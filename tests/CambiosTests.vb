@@ -208,22 +208,17 @@ Public Class CambiosTests
     Public Sub Executor_CancelarAQueCorreDeixaCorrerAsSeguintes()
         Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
         Tarefas()
-        Dim tAntiguo As New ToExecute("antiguo-demo.info", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
-        Dim tNuevo As New ToExecute("nuevo-demo.net", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
-        Dim tEjemplo As New ToExecute("ejemplo-demo.com", TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))
+        Dim t() As ToExecute = {"antiguo-demo.info", "nuevo-demo.net", "ejemplo-demo.com"}.Select(Function(d) New ToExecute(d, TipoCambio.Bloqueos, Lkv("Lock", True), New List(Of Integer))).ToArray
         Dim cli As Net.Sockets.TcpClient = Reter()
         Try
-            ForAll.ExecutorAgent.AddTask(tAntiguo)
-            ForAll.ExecutorAgent.AddTask(tNuevo)
-            ForAll.ExecutorAgent.AddTask(tEjemplo)
-            Assert.IsTrue(Esperar(Function() tAntiguo.Estado = TipoEstado.Ejecutando, 10))
-            ForAll.ExecutorAgent.CancelTask(tAntiguo)
+            Array.ForEach(t, AddressOf ForAll.ExecutorAgent.AddTask)
+            Assert.IsTrue(Esperar(Function() t(0).Estado = TipoEstado.Ejecutando, 10))
+            ForAll.ExecutorAgent.CancelTask(t(0))
         Finally
             Soltar(cli)
             EsperarExecutor(thAntes)
         End Try
-        Assert.AreEqual(TipoEstado.Finalizada, tNuevo.Estado)
-        Assert.AreEqual(TipoEstado.Finalizada, tEjemplo.Estado)
+        Assert.AreEqual({TipoEstado.Finalizada, TipoEstado.Finalizada}, {t(1).Estado, t(2).Estado})
     End Sub
 
     ''' <summary>
