@@ -213,12 +213,13 @@ Module Utils
 
   Public Function UnixDateToDate(lSeconds As Long) As Date
     Dim dStartPoint As Date = New Date(1970, 1, 1, 0, 0, 0)
-    Return dStartPoint.AddSeconds(lSeconds).AddHours(DateTimeOffset.Now.Offset.Hours)
+    ' The start point is UTC: ToLocalTime applies the offset that the zone had on that date.
+    Return dStartPoint.AddSeconds(lSeconds).ToLocalTime
   End Function
 
   Public Function DateToUnixDate(dt As Date) As Long
     Dim dStartPoint As Date = New Date(1970, 1, 1, 0, 0, 0)
-    Return (dt - dStartPoint).TotalSeconds
+    Return (dt.ToUniversalTime - dStartPoint).TotalSeconds
   End Function
 
 
@@ -490,7 +491,7 @@ Module Utils
   Public Function GetDomain(ByVal strUrl As String) As String
     If strUrl = Nothing Then Return Nothing
     strUrl = strUrl.Replace("www.", Nothing)
-    strUrl = strUrl.Substring(strUrl.IndexOf("://") + 3)
+    If strUrl.Contains("://") Then strUrl = strUrl.Substring(strUrl.IndexOf("://") + 3)
     Dim itmp As Integer = strUrl.IndexOf("/")
     If itmp > -1 Then
       Return Left(strUrl, itmp)
@@ -535,7 +536,8 @@ Module Utils
     Dim strNew As String = strReturn.Substring(iPosLastEnter)
 
     Do While strNew.Replace(vbLf, "") = Nothing
-      strReturn = strReturn.Substring(0, iPosLastEnter - 1)
+      ' Drops the last LF and any CR before it.
+      strReturn = strReturn.Substring(0, iPosLastEnter).TrimEnd(ControlChars.Cr)
       If strReturn = Nothing Then Exit Do
       iPosLastEnter = strReturn.LastIndexOf(vbLf)
       If iPosLastEnter = -1 Then Exit Do

@@ -38,6 +38,10 @@ Public Class InicioTests
         Assert.AreEqual(5, Entorno.Filas("SELECT * FROM {0}t1 AS t").Rows.Count)
         login.RestoreTables()
         Assert.AreEqual(1, Entorno.Filas("SELECT * FROM {0}t1 AS t WHERE dominio='marca-demo.eu'").Rows.Count)
+        ' Unha táboa sen copia queda como estaba.
+        ForAll.DH.Conexion.ExecuteNonQuery(String.Format("DROP TABLE bck_{0}t3", login.Token))
+        login.RestoreTables()
+        Assert.AreEqual(6, Entorno.Filas("SELECT * FROM {0}t3 AS t").Rows.Count)
     End Sub
 
     <Test>

@@ -81,6 +81,7 @@ Public Class Connection
 
     Public Sub New(ByVal strNewPath As String)
         strPath = strNewPath
+        strServer = strPath
         msConCe = Nothing
         Connect()
     End Sub

@@ -33,6 +33,7 @@ Public Class ColumnDefinition
         If TypeDH.StartsWith("int(4)") _
             OrElse TypeDH.StartsWith("smallint") _
             OrElse TypeDH.StartsWith("tinyint") _
+            OrElse TypeDH.StartsWith("int(10)") _
             OrElse TypeDH.StartsWith("int(11)") _
             OrElse TypeDH.StartsWith("decimal") _
         Then

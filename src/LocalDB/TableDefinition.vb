@@ -73,8 +73,14 @@ Public Class TableDefinition
         Dim strFields As String = String.Join(", ", Columns.Select(Function(c) c.Field).ToArray)
         ForAll.DH.Conexion.ExecuteNonQuery("INSERT INTO bck_" & Token & Name & " (" & strFields & ") SELECT " & strFields & " FROM " & Token & Name)
         AllowInsertIdentity(False, "bck_" & Token & Name)
+        Return True
     End Function
     Public Function CreateRestoreInDB() As Boolean
+        ' Without a backup table there is nothing to copy back, and the live table is kept.
+        If ForAll.DH.Conexion.GetTable("SELECT * FROM bck_" & Token & Name & " AS t WHERE 1 = 0", "t", False) Is Nothing Then
+            Utils.WriteLog("Non se restaurou a tabla " & Name & " porque non ten copia de seguridade", True, MsgBoxStyle.Critical)
+            Return False
+        End If
         ' The drop, create and copy share one transaction; any failure rolls them all back.
         ForAll.DH.Conexion.TransactionBegin()
         Try
@@ -90,8 +96,11 @@ Public Class TableDefinition
             Dim strFields As String = String.Join(", ", Columns.Select(Function(c) c.Field).ToArray)
             ForAll.DH.Conexion.ExecuteNonQuery("INSERT INTO " & Token & Name & " (" & strFields & ") SELECT " & strFields & " FROM bck_" & Token & Name)
             AllowInsertIdentity(False, Token & Name)
+            Return True
         Catch ex As Exception
+            Utils.WriteLog("Non se restaurou a tabla " & Name & " porque: " & ex.Message, True, MsgBoxStyle.Critical)
             ForAll.DH.Conexion.TransactionRollBack()
+            Return False
         Finally
             ' Runs on success and on failure, after any rollback.
             ForAll.DH.Conexion.TransactionEnd()
@@ -110,7 +119,8 @@ Public Class TableDefinition
         Next
         ' Tables without an identity column need no SET statement.
         If strIdentityField = Nothing Then Return True
-        Return ForAll.DH.Conexion.ExecuteNonQuery("SET IDENTITY_INSERT " & strTableName & IIf(bAllow, " ON", " OFF")) > 0
+        ' The driver reports -1 for a SET statement; a failure gives 0.
+        Return ForAll.DH.Conexion.ExecuteNonQuery("SET IDENTITY_INSERT " & strTableName & IIf(bAllow, " ON", " OFF")) = -1
     End Function
 End Class
 End Namespace

@@ -103,10 +103,10 @@ Namespace System.Data.SqlServerCe
 
         ''' <summary>Rows changed by INSERT, UPDATE or DELETE; -1 for other statements (CREATE,
         ''' DROP...) as SQL Server Compact gives, where SQLite would repeat the last count;
-        ''' 0 for SET IDENTITY_INSERT, which is not run.</summary>
+        ''' SET IDENTITY_INSERT, which is not run, gives -1 too.</summary>
         Public Function ExecuteNonQuery() As Integer
             Dim texto As String = Sql.Reescribir(strSQL)
-            If texto Is Nothing Then Return 0
+            If texto Is Nothing Then Return -1
             Using cmd As SqliteCommand = Sql.Comando(texto, con)
                 Dim n As Integer = cmd.ExecuteNonQuery()
                 If Sql.reCambiaFilas.IsMatch(texto) Then Return n
