@@ -279,7 +279,12 @@ Public Class Executor
 
 
         Catch ex As Exception
-
+            ' The task ends as an error and leaves the list, so Run goes on with the next one.
+            tsk.Estado = TipoEstado.Error
+            MutexLock(accesoLista, "accesoLista ExecuteTask2")
+            lTask.Remove(tsk)
+            MutexUnlock(accesoLista, "accesoLista ExecuteTask2")
+            Form.MoveItemTo(tsk.ItemInListView, ex.Message)
         End Try
         ' This is still inside DoWork, so the old worker is busy. A fresh worker lets Run start
         ' the next task. Reassigning the WithEvents field also unhooks the old worker, so its

@@ -223,7 +223,10 @@ Partial Public Class LoginInfo
     End Sub
     Public Function LoadTasksFor(strDomain As String) As Boolean
         Dim row, rows() As DataRow
+        ' The loading thread removes rows under the same lock.
+        MutexLock(muLoading, "SelectROWS")
         rows = TableRows.Select("Domain='" & strDomain & "'")
+        MutexUnlock(muLoading, "SelectROWS")
         For Each row In rows
             MutexLock(muLoading, "RemoveAtROWS")
             If row.RowState = DataRowState.Unchanged Then
@@ -236,7 +239,12 @@ Partial Public Class LoginInfo
         Return lPendingTasks.ContainsKey(strDomain, False)
     End Function
     Public Function HasTasksFor(strDomain As String) As Boolean
-        Return TableRows.Select("Domain='" & strDomain & "'").Count > 0
+        MutexLock(muLoading, "SelectROWS")
+        Try
+            Return TableRows.Select("Domain='" & strDomain & "'").Count > 0
+        Finally
+            MutexUnlock(muLoading, "SelectROWS")
+        End Try
     End Function
     Private Function LoadTaskFromRow(row As DataRow) As Boolean
         Try
@@ -289,7 +297,7 @@ Partial Public Class LoginInfo
 
     Public Sub SavePendingTasks(Optional bUseThread As Boolean = True)
         If bUseThread Then
-            If thPendings.ThreadState = ThreadState.Running Then
+            If thPendings.IsAlive Then
                 Return
             End If
             thPendings = New Thread(AddressOf SaveAllPendingTasks)
@@ -347,7 +355,7 @@ Partial Public Class LoginInfo
     Public Sub UpdateTables()
         WriteLog("UpdateTables", False, MsgBoxStyle.Information)
         Utils2.UpdateOptionRegistry(Login, "Updating", True, Nothing)
-        If thThreadingUpdate IsNot Nothing AndAlso thThreadingUpdate.ThreadState = ThreadState.Running Then
+        If thThreadingUpdate IsNot Nothing AndAlso thThreadingUpdate.IsAlive Then
             Return
         End If
         thThreadingUpdate = New Thread(AddressOf ExecuteUpdateTables)
@@ -465,7 +473,7 @@ Partial Public Class LoginInfo
 #Region "BackUp And Restore Tables"
 
     Public Sub BackupTables()
-        If thThreadingBackup IsNot Nothing AndAlso thThreadingBackup.ThreadState = ThreadState.Running Then
+        If thThreadingBackup IsNot Nothing AndAlso thThreadingBackup.IsAlive Then
             Return
         End If
         thThreadingBackup = New Thread(AddressOf ExecuteBackupTables)

@@ -63,7 +63,7 @@ Public Class MDIMain
         Dim bLoadedTasksBefore As Boolean = bLoadedTasks
         bLoadedTasks = False
         bOpenActions = False
-        If Not ForAll.thThreadingUpdate Is Nothing AndAlso ForAll.thThreadingUpdate.ThreadState = System.Threading.ThreadState.Running Then
+        If Not ForAll.thThreadingUpdate Is Nothing AndAlso ForAll.thThreadingUpdate.IsAlive Then
             Try
                 If MsgBox(My.Resources.Translates.Actualizando_tablas_o_cancelar, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
                     Exit Sub
@@ -73,7 +73,7 @@ Public Class MDIMain
             Catch ex As Exception
             End Try
         End If
-        If Not ForAll.thThreadingBackup Is Nothing AndAlso ForAll.thThreadingBackup.ThreadState = System.Threading.ThreadState.Running Then
+        If Not ForAll.thThreadingBackup Is Nothing AndAlso ForAll.thThreadingBackup.IsAlive Then
             Try
                 If MsgBox(My.Resources.Translates.Copia_de_seguridad_o_cancelar, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
                     Exit Sub
@@ -435,10 +435,10 @@ Public Class MDIMain
         End If
         Utils.SetCursorWait(Nothing)
         ShowTasks()
-        ' bwExecutor must not be busy here, because RunWorkerAsync throws
-        ' InvalidOperationException otherwise. The call returns at once, so the wait cursor covers
-        ' only the start, not the work.
-        Me.bwExecutor.RunWorkerAsync(True)
+        ' While bwExecutor is busy nothing more is started (RunWorkerAsync would throw
+        ' InvalidOperationException). The call returns at once, so the wait cursor covers only the
+        ' start, not the work.
+        If Not Me.bwExecutor.IsBusy Then Me.bwExecutor.RunWorkerAsync(True)
         Utils.SetCursorDefault()
     End Sub
 

@@ -183,6 +183,7 @@ Public Class frmTasks
 
     End Sub
     Private Sub lvPending_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvPending.SelectedIndexChanged
+        buCancelTask.Enabled = False
         For Each item As ListViewItem In lvPending.SelectedItems
             If item.Tag.estado = TipoEstado.Pendiente Then
                 buCancelTask.Enabled = True

@@ -112,6 +112,10 @@ Public Class CambiosTests
         Assert.AreEqual({"Dns1", "Dns2"}, lServidores.Select(Function(kv) kv.Key).ToArray)
         Executar()
         Assert.AreEqual("ns2.demo-dns.example", Entorno.Filas("SELECT dns2 FROM {0}t3 AS t WHERE dominio='ejemplo-demo.com'").Rows(0)(0))
+        ' Un segundo clic mentres se executan as pendentes non volve arrancar o executor.
+        frmMain.tsbPendingTasks.PerformClick()
+        frmMain.tsbPendingTasks.PerformClick()
+        Assert.IsTrue(Esperar(Function() Not frmMain.bwExecutor.IsBusy), "ExecuteAll non rematou")
     End Sub
 
     <Test, Order(4)>
@@ -388,7 +392,7 @@ Public Class CambiosTests
     ''' Retén o servizo cunha petición sen rematar: as chamadas seguintes agardan ata Soltar, como
     ''' cun servizo lento.
     ''' </summary>
-    Private Shared Function Reter() As Net.Sockets.TcpClient
+    Friend Shared Function Reter() As Net.Sockets.TcpClient
         Dim cli As New Net.Sockets.TcpClient("127.0.0.1", Entorno.k_Porto)
         Dim b() As Byte = Text.Encoding.ASCII.GetBytes("POST / HTTP/1.1" & vbCrLf & "Host: 127.0.0.1" & vbCrLf & "Content-Length: 10" & vbCrLf & vbCrLf)
         cli.GetStream.Write(b, 0, b.Length)
@@ -396,7 +400,7 @@ Public Class CambiosTests
         Return cli
     End Function
 
-    Private Shared Sub Soltar(cli As Net.Sockets.TcpClient)
+    Friend Shared Sub Soltar(cli As Net.Sockets.TcpClient)
         Dim b() As Byte = Text.Encoding.ASCII.GetBytes("0123456789")
         cli.GetStream.Write(b, 0, b.Length)
         cli.GetStream.ReadByte()

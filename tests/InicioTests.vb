@@ -23,8 +23,21 @@ Public Class InicioTests
 
     <Test>
     Public Sub ActualizarBD_EnchaAsTaboasLocaisEGardaAData()
-        Entorno.Conectar()
+        Dim login As LoginInfo = Entorno.Conectar()
         Assert.AreEqual(6, Entorno.Filas("SELECT * FROM {0}t1 AS t").Rows.Count)
+        ' Pedida outra vez mentres a primeira agarda polo servizo, non se arranca outra.
+        Dim cli As Net.Sockets.TcpClient = CambiosTests.Reter()
+        Dim th As Threading.Thread
+        Try
+            login.UpdateTables()
+            th = ForAll.thThreadingUpdate
+            Threading.Thread.Sleep(1000)
+            login.UpdateTables()
+            Assert.AreSame(th, ForAll.thThreadingUpdate)
+        Finally
+            CambiosTests.Soltar(cli)
+        End Try
+        Entorno.EsperarFio(th)
         Assert.AreEqual(5, Entorno.Filas("SELECT * FROM {0}t4 AS t").Rows.Count)
         Assert.AreNotEqual(Date.MinValue, New LoginInfo("demo", "demo").LastUpdate)
     End Sub

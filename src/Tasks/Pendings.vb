@@ -80,10 +80,15 @@ Namespace Tasks
                 For I As Integer = 0 To dict.Count - 1
                     For J As Integer = 0 To dict(Keys(I)).Count - 1
                         For K As Integer = 0 To dict(Keys(I))(dict(Keys(I)).Keys(J)).Count - 1
-                            dict(Keys(I))(dict(Keys(I)).Keys(J))(dict(Keys(I))(dict(Keys(I)).Keys(J)).Keys(K)).Save()
+                            Try
+                                dict(Keys(I))(dict(Keys(I)).Keys(J))(dict(Keys(I))(dict(Keys(I)).Keys(J)).Keys(K)).Save()
+                            Catch ex As Exception
+                                ' A failed save is logged and the remaining saves still run.
+                                Utils.WriteLog(ex.Message, True, MsgBoxStyle.Critical)
+                                Continue For
+                            End Try
                             ' The event fires once for each saved pending, so a domain can be
-                            ' reported several times. Any exception stops the remaining saves
-                            ' without notice.
+                            ' reported several times.
                             RaiseEvent ChangedState(State.Saved, Keys(I))
                         Next
                     Next
@@ -380,7 +385,7 @@ NextDomain:
                 Case Else : Return strReturn
             End Select
             If row Is Nothing Then
-                Return IIf(oIfNothing Is Nothing, oIfNothing, Nothing)
+                Return oIfNothing
             End If
             Return ConnectionUtils.GetValue(row(kv.Key))
         End Function
