@@ -120,7 +120,8 @@ Public Class frmClasificacion
 
     ''' <summary>
     ''' This runs on the worker thread from Load and on the UI thread from the buttons. The Finally
-    ''' block always restores the cursor and re-enables Button1, also after the early exit.
+    ''' block always restores the cursor and re-enables Button1, also after the early exit, unless
+    ''' the window was closed while loading.
     ''' </summary>
     Private Sub RefreshDomains()
         Try
@@ -166,7 +167,8 @@ Public Class frmClasificacion
         Finally
             ClearMemory()
             SetCursorDefault()
-            ChangingEnableButton(Button1, True)
+            ' A closed window's button can no longer be reached from the worker thread.
+            If Not IsDisposed Then ChangingEnableButton(Button1, True)
         End Try
 
     End Sub

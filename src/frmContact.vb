@@ -181,7 +181,9 @@ Public Class frmContact
         Try
             Call SetValuesFromDB(solviLia.Tasks.TipoAccion.ContactAdmin, GetContactAdmin())
         Catch ex As Exception
-
+            ' A failed load is shown and ends the loading state, so later edits are still tracked.
+            bLoading = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -308,6 +310,10 @@ Public Class frmContact
         Try
             Call SetValuesFromDB(eTipoAccion, Nothing)
         Catch ex As Exception
+            ' As in buGetData_Click; nothing was undone, so the dialog does not return OK.
+            bLoading = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Me.DialogResult = Windows.Forms.DialogResult.None
         End Try
     End Sub
 
@@ -323,6 +329,9 @@ Public Class frmContact
             Call SetValuesFromDB(IIf(sender.checked, solviLia.Tasks.TipoAccion.ContactAdmin, eTipoAccion), IIf(sender.checked, GetContactAdmin, cntOri))
 
         Catch ex As Exception
+            ' As in buGetData_Click.
+            bLoading = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 

@@ -335,4 +335,23 @@ Public Class BuscaTests
         End Using
     End Sub
 
+    ''' <summary>Pechada a xanela de etiquetas mentres carga, a carga do fío remata sen erro.</summary>
+    <Test>
+    Public Sub Clasificacion_PecharMentresCargaNonFallaNoFio()
+        Dim frm As New frmClasificacion
+        frm.Show()
+        frm.Close()
+        Dim exFio As Exception = Nothing
+        Dim th As New Threading.Thread(Sub()
+                                           Try
+                                               GetType(frmClasificacion).GetMethod("RefreshDomains", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+                                           Catch ex As Exception
+                                               exFio = ex
+                                           End Try
+                                       End Sub)
+        th.Start()
+        Entorno.EsperarFio(th)
+        Assert.IsNull(exFio)
+    End Sub
+
 End Class
