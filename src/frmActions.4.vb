@@ -337,16 +337,20 @@ Partial Public Class frmActions
         lblDNS.Text = Me.lblDNS.Text
         lblDNS.Size = Me.lblDNS.Size
         lblDNS.TextAlign = Me.lblDNS.TextAlign
-        ' The pair number is half the current control count plus one: with 4 controls the new pair
-        ' is number 3.
-        lblDNS.Name = "lblDNS" & flpDNSs.Controls.Count / 2 + 1
+        ' The pair number is the first one no box holds: with boxes 1 and 2 the new pair is number
+        ' 3, and with boxes 1 and 3 (2 removed) it is number 2, so no two pairs share a name.
+        Dim intDNS As Integer = 1
+        While flpDNSs.Controls.ContainsKey("txDNSChange" & intDNS)
+            intDNS += 1
+        End While
+        lblDNS.Name = "lblDNS" & intDNS
 
         Dim txDNSChange As New TextBox
         txDNSChange.AutoCompleteMode = AutoCompleteMode.SuggestAppend
         txDNSChange.AutoCompleteSource = AutoCompleteSource.CustomSource
         txDNSChange.AutoCompleteCustomSource = txDNSChange1.AutoCompleteCustomSource
         txDNSChange.Size = txDNSChange1.Size
-        txDNSChange.Name = "txDNSChange" & CStr(flpDNSs.Controls.Count / 2 + 1)
+        txDNSChange.Name = "txDNSChange" & intDNS
         txDNSChange.Tag = txDNSChange1.Tag
 
         flpDNSs.Controls.Add(lblDNS)

@@ -13,6 +13,7 @@ Partial Public Class frmActions
         SetCursorWait(Nothing)
         bIgnoreChanges = True
         RestartControls()
+        lRbDistintos.Clear()
 
         Dim pendingsSelected As New Tasks.Pendings
         Dim dictTiposCambio_TiposAccion As New Dictionary(Of XmlRpc.TipoCambio, List(Of Tasks.TipoAccion))
@@ -385,20 +386,28 @@ Partial Public Class frmActions
     End Sub
 
     ''' <summary>
+    ''' First buttons of the pairs already marked as mixed in the selection being loaded.
+    ''' </summary>
+    Private lRbDistintos As New List(Of RadioButton)
+
+    ''' <summary>
     ''' With both buttons unchecked, the first value checks the matching button. A later opposite
     ''' value unchecks the button that is checked, so neither shows, which marks the domains as
-    ''' mixed.
+    ''' mixed, and later values leave the pair so.
     ''' </summary>
     Private Sub SetValueToControl(ByVal rbTrue As RadioButton, ByVal rbFalse As RadioButton, ByVal bValue As Boolean)
+        If lRbDistintos.Contains(rbTrue) Then Exit Sub
         If bValue Then
             If rbFalse.Checked Then
                 rbFalse.Checked = False
+                lRbDistintos.Add(rbTrue)
             Else
                 rbTrue.Checked = True
             End If
         Else
             If rbTrue.Checked Then
                 rbTrue.Checked = False
+                lRbDistintos.Add(rbTrue)
             Else
                 rbFalse.Checked = True
             End If
@@ -487,7 +496,7 @@ Partial Public Class frmActions
             SetCursorWait(Nothing)
             Try
                 ' Copies a header line plus one tab-separated line per selected row, joined by
-                ' CRLF. Any exception here is swallowed.
+                ' CRLF.
                 If e.KeyCode = Keys.C AndAlso lvResults.SelectedItems.Count > 0 Then
                     Dim strContent As String = Nothing
                     Dim ret As New List(Of String)
@@ -513,7 +522,10 @@ Partial Public Class frmActions
                     lvResults.EndUpdate()
                 End If
             Catch ex As Exception
-
+                ' A copy or selection that fails (the clipboard busy) is told, and the list paints
+                ' again.
+                lvResults.EndUpdate()
+                MsgBox(My.Resources.Translates.Error_simple & " " & ex.Message, MsgBoxStyle.Critical)
             End Try
             SetCursorDefault()
         End If

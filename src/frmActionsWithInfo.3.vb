@@ -137,11 +137,12 @@ Partial Public Class frmActionsWithInfo
     ' 24 controls make 12 pairs, matching the dns1 to dns12 columns.
     If flpDNSs.Controls.Count >= 24 Then Exit Sub
     Dim lblNew As New Label : lblNew.Text = Me.lblDNS.Text : lblNew.Size = Me.lblDNS.Size : lblNew.TextAlign = Me.lblDNS.TextAlign
-    ' Count is always even, one label plus one textbox per server, so /2 gives a whole number.
-    ' With 4 controls the new pair is numbered 3.
-    lblNew.Name = "lblDNS" & (flpDNSs.Controls.Count / 2 + 1)
+    ' The pair takes the first number no box holds: after boxes 1 and 2 it is 3, after boxes 1
+    ' and 3 (2 removed) it is 2, so no two pairs share a name.
+    Dim intDNS As Integer = 1 : While flpDNSs.Controls.ContainsKey("txDNSChange" & intDNS) : intDNS += 1 : End While
+    lblNew.Name = "lblDNS" & intDNS
     Dim txNew As New TextBox : txNew.AutoCompleteMode = AutoCompleteMode.SuggestAppend : txNew.AutoCompleteSource = AutoCompleteSource.CustomSource : txNew.AutoCompleteCustomSource = Me.txDNSChange1.AutoCompleteCustomSource
-    txNew.Size = Me.txDNSChange1.Size : txNew.Name = "txDNSChange" & (flpDNSs.Controls.Count / 2 + 1) : txNew.Tag = Me.txDNSChange1.Tag
+    txNew.Size = Me.txDNSChange1.Size : txNew.Name = "txDNSChange" & intDNS : txNew.Tag = Me.txDNSChange1.Tag
     ' Focus moves only on a real click. Programmatic calls pass Nothing.
     flpDNSs.Controls.Add(lblNew) : flpDNSs.Controls.Add(txNew) : flpDNSs.SetFlowBreak(txNew, True) : flpDNSs.ScrollControlIntoView(txNew) : ctrlDNSLast = txNew : If sender IsNot Nothing Then txNew.Focus()
     AddHandler txNew.GotFocus, AddressOf CurrentDNSControl : AddHandler txNew.TextChanged, AddressOf txs_TextChanged : CheckDNSButtons()

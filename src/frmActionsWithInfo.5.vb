@@ -14,6 +14,7 @@ Partial Public Class frmActionsWithInfo
         ' than by the user.
         bIgnoreChanges = True
         Call RestartControls()
+        lRbDistintos.Clear()
 
         Dim bDistinctValues As Boolean
         Dim Pendings As New Tasks.Pendings
@@ -369,19 +370,27 @@ Partial Public Class frmActionsWithInfo
     End Sub
 
     ''' <summary>
+    ''' First buttons of the pairs already marked as mixed in the selection being loaded.
+    ''' </summary>
+    Private lRbDistintos As New List(Of RadioButton)
+
+    ''' <summary>
     ''' Neither button checked means the domains disagree. A value opposite to the one already
-    ''' checked unchecks that button instead of checking its own.
+    ''' checked unchecks that button instead of checking its own, and later values leave the pair so.
     ''' </summary>
     Private Sub SetValueToControl(rbTrue As RadioButton, rbFalse As RadioButton, bValue As Boolean)
+        If lRbDistintos.Contains(rbTrue) Then Exit Sub
         If bValue Then
             If rbFalse.Checked Then
                 rbFalse.Checked = False
+                lRbDistintos.Add(rbTrue)
             Else
                 rbTrue.Checked = True
             End If
         Else
             If rbTrue.Checked Then
                 rbTrue.Checked = False
+                lRbDistintos.Add(rbTrue)
             Else
                 rbFalse.Checked = True
             End If

@@ -176,6 +176,8 @@ Public Class frmFiltros
     ''' </summary>
     Private Function GetFiltro(Optional bForceToEnd As Boolean = False) As String
         Dim oFiltros As New List(Of String)
+        ' A new attempt (OK pressed again after a failed check) starts the summary afresh.
+        lResumenToReturn.Clear()
         'chkDominio - .Checked Dominio.
         If chkDominio.Checked Then
             If txDominio.Text = Nothing Then
@@ -300,8 +302,7 @@ Public Class frmFiltros
                 fecFin = dtpFechaExpiracionEntreFin.Value
                 strFDSInfo = String.Format(My.Resources.Translates.entre_fechas, fecIni.ToShortDateString, fecFin.ToShortDateString)
             ElseIf Not bForceToEnd Then
-                MsgBox(My.Resources.Translates.Introduzca_el_nombre_del_contacto_que_desea_buscar, MsgBoxStyle.Exclamation)
-                txContacto.Focus()
+                MsgBox(My.Resources.Translates.Introduzca_la_fecha_de_expiración_que_desea_buscar, MsgBoxStyle.Exclamation)
                 Throw New ForAll.CancelProccess
             End If
             oFiltros.Add("fin" & String.Format(" BETWEEN '{0}' AND '{1}'", FormatDateSQL(fecIni, True), FormatDateSQL(fecFin, False)))

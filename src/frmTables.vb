@@ -155,9 +155,8 @@ Public Class frmTables
                         "t3 AS t3 ON tabla.dominio=t3.dominio LEFT JOIN " & actLogin.Token & _
                         "t4 AS t4 ON t3.registrant=t4.id OR t3.admin=t4.id OR t3.tech=t4.id OR t3.billing=t4.id"
                 Case 4 ' DNS asignadas
-                    ' ValuesForDNS treats every column after the first as a DNS slot. The DNS
-                    ' action therefore expects the result list to have this layout, with dns1 to
-                    ' dns12.
+                    ' ValuesForDNS takes the dns columns as the DNS slots. The DNS action therefore
+                    ' expects the result list to have this layout, with dns1 to dns12.
                     strSelect = "SELECT DISTINCT tabla.dominio, t3.dns1, t3.dns2, t3.dns3, t3.dns4, t3.dns5, t3.dns6, t3.dns7, t3.dns8, t3.dns9, t3.dns10, t3.dns11, t3.dns12 FROM " & actLogin.Token & "t1 as Tabla INNER JOIN " & actLogin.Token & "t3 AS t3 ON tabla.dominio=t3.dominio"
                 Case 5 ' Dominios con renovación automática
                     strSelect = "SELECT DISTINCT tabla.dominio, autorenovacion FROM " & actLogin.Token & "t1 as Tabla"
@@ -515,13 +514,18 @@ Public Class frmTables
             lDNSLabel.Size = lblDNS1.Size
             lDNSLabel.TextAlign = lblDNS1.TextAlign
             ' The label and text box share the same number suffix, so buDNSDel can find the label
-            ' by swapping the name prefix.
-            lDNSLabel.Name = "lblDNS" & flpDNSs.Controls.Count
+            ' by swapping the name prefix. It is the first number no box holds, the DNS slot the
+            ' box sets: 2, 3, ... in order, or the slot of a pair removed before.
+            Dim intDNS As Integer = 1
+            While flpDNSs.Controls.ContainsKey("txDNSChange" & intDNS)
+                intDNS += 1
+            End While
+            lDNSLabel.Name = "lblDNS" & intDNS
             flpDNSs.Controls.Add(lDNSLabel)
 
             Dim lDNSText As New TextBox()
             lDNSText.Size = txDNSChange1.Size
-            lDNSText.Name = "txDNSChange" & flpDNSs.Controls.Count - 1
+            lDNSText.Name = "txDNSChange" & intDNS
             lDNSText.Tag = txDNS.Tag
             flpDNSs.Controls.Add(lDNSText)
             flpDNSs.SetFlowBreak(lDNSText, True)
@@ -623,8 +627,9 @@ Public Class frmTables
 
         Dim dnsList As New List(Of DNSChange)
         For i As Integer = 1 To lvResults.Columns.Count - 1
-            ' A column named "dns3" becomes slot "Dns3".
-            dnsList.Add(New DNSChange(lvResults.Columns(i).Text.Replace("dns", "Dns"), it.SubItems(i).Text, False))
+            ' A column named "dns3" becomes slot "Dns3". The other views' columns (dates, product
+            ' type...) are no DNS slots, so from them no server is known and nothing is queued.
+            If lvResults.Columns(i).Text.StartsWith("dns") Then dnsList.Add(New DNSChange(lvResults.Columns(i).Text.Replace("dns", "Dns"), it.SubItems(i).Text, False))
         Next
 
 

@@ -221,6 +221,28 @@ Public Class CambiosTests
         Assert.AreEqual({TipoEstado.Finalizada, TipoEstado.Finalizada}, {t(1).Estado, t(2).Estado})
     End Sub
 
+    <Test, Order(8)>
+    Public Sub Bloqueo_TresDominiosQueNonCoincidenNonAmosanValorComun()
+        Dim asTres() As String = {"ejemplo-demo.com", "marca-demo.eu", "tienda-demo.es"}
+        Seleccionar(asTres(0))
+        frm.rbLockAct.Checked = True
+        Seleccionar(asTres(1))
+        frm.rbLockDes.Checked = True
+        Seleccionar(asTres(2))
+        frm.rbLockAct.Checked = True
+        Seleccionar(asTres)
+        Assert.IsFalse(frm.rbLockAct.Checked OrElse frm.rbLockDes.Checked)
+        ' A xanela de accións con información carga igual as mesmas pendentes
+        Using fi As New frmActionsWithInfo
+            fi.Show()
+            Entorno.NoDialogo(Of frmFiltros)(AddressOf fi.ToolStripButton1.PerformClick, Sub(f) f.buOk.PerformClick())
+            fi.buMostrar.PerformClick()
+            Seleccionar(fi.lvResults, asTres)
+            Assert.IsFalse(fi.rbLockAct.Checked OrElse fi.rbLockDes.Checked)
+        End Using
+        frm.buDelTasks.PerformClick()
+    End Sub
+
     ''' <summary>
     ''' Despois das regras, que contan cos servidores de ejemplo-demo.com e nuevo-demo.net.
     ''' </summary>
@@ -231,15 +253,39 @@ Public Class CambiosTests
         ft.cbMostrar.SelectedIndex = 4
         ft.buMostrar.PerformClick()
         For Each it As ListViewItem In ft.lvResults.Items
-            it.Checked = {"ejemplo-demo.com", "nuevo-demo.net"}.Contains(it.Text)
+            it.Checked = {"ejemplo-demo.com", "nuevo-demo.net", "tienda-demo.es"}.Contains(it.Text)
         Next
         ft.chkDNSServers.Checked = True
         ft.txDNSChange1.Text = "ns1.nuevo-dns.example"
         ft.buDNSAdd.PerformClick()
         ft.flpDNSs.Controls("txDNSChange2").Text = "ns2.nuevo-dns.example"
+        ' A terceira caixa é o terceiro servidor (tienda-demo.es xa ten un dns3)
+        ft.buDNSAdd.PerformClick()
+        ft.flpDNSs.Controls(ft.flpDNSs.Controls.Count - 1).Text = "ns3.nuevo-dns.example"
         Executar(AddressOf ft.buExecuteDNS.PerformClick)
         ft.Close()
-        Assert.AreEqual(2, Entorno.Filas("SELECT * FROM {0}t3 AS t WHERE dns1='ns1.nuevo-dns.example' AND dns2='ns2.nuevo-dns.example' AND dominio IN ('ejemplo-demo.com','nuevo-demo.net')").Rows.Count)
+        Assert.AreEqual(3, Entorno.Filas("SELECT * FROM {0}t3 AS t WHERE dns1='ns1.nuevo-dns.example' AND dns2='ns2.nuevo-dns.example' AND dns3='ns3.nuevo-dns.example' AND dominio IN ('ejemplo-demo.com','nuevo-demo.net','tienda-demo.es')").Rows.Count)
+    End Sub
+
+    <Test, Order(21)>
+    Public Sub Taboas_ExecutarDNSDendeOutraVistaNonEncolaAsSuasColumnas()
+        frmMain.tsbTables.PerformClick()
+        Dim ft As frmTables = CType(Utils.GetOpenForm("frmTables"), frmTables)
+        ft.cbMostrar.SelectedIndex = 0
+        ft.buMostrar.PerformClick()
+        For Each it As ListViewItem In ft.lvResults.Items
+            it.Checked = it.Text = "marca-demo.eu"
+        Next
+        ft.chkDNSServers.Checked = True
+        ft.txDNSChange1.Text = "ns1.nuevo-dns.example"
+        Dim lv As ListView = Tarefas().lvPending
+        Dim iTarefas As Integer = lv.Items.Count
+        Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
+        ft.buExecuteDNS.PerformClick()
+        ft.Close()
+        ' Unha tarefa encolada agárdase, para que non corra na proba seguinte
+        If lv.Items.Count > iTarefas Then EsperarExecutor(thAntes)
+        Assert.AreEqual(iTarefas, lv.Items.Count)
     End Sub
 
 #End Region
@@ -353,10 +399,14 @@ Public Class CambiosTests
     ''' Selecciona os dominios na lista e solta o rato sobre ela, como o usuario.
     ''' </summary>
     Private Sub Seleccionar(ParamArray asDominios() As String)
-        For Each it As ListViewItem In frm.lvResults.Items
+        Seleccionar(frm.lvResults, asDominios)
+    End Sub
+
+    Private Shared Sub Seleccionar(lv As ListView, ParamArray asDominios() As String)
+        For Each it As ListViewItem In lv.Items
             it.Selected = asDominios.Contains(it.Text)
         Next
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.lvResults, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lv, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
     ''' <summary>
