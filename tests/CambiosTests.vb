@@ -252,15 +252,7 @@ Public Class CambiosTests
     ''' </summary>
     <Test, Order(20)>
     Public Sub Taboas_ExecutarDNSChegaAoServizoPorCadaDominioMarcado()
-        frmMain.tsbTables.PerformClick()
-        Dim ft As frmTables = CType(Utils.GetOpenForm("frmTables"), frmTables)
-        ft.cbMostrar.SelectedIndex = 4
-        ft.buMostrar.PerformClick()
-        For Each it As ListViewItem In ft.lvResults.Items
-            it.Checked = {"ejemplo-demo.com", "nuevo-demo.net", "tienda-demo.es"}.Contains(it.Text)
-        Next
-        ft.chkDNSServers.Checked = True
-        ft.txDNSChange1.Text = "ns1.nuevo-dns.example"
+        Dim ft As frmTables = TaboasDNS(4, "ejemplo-demo.com", "nuevo-demo.net", "tienda-demo.es")
         ft.buDNSAdd.PerformClick()
         ft.flpDNSs.Controls("txDNSChange2").Text = "ns2.nuevo-dns.example"
         ' A terceira caixa é o terceiro servidor (tienda-demo.es xa ten un dns3)
@@ -273,15 +265,7 @@ Public Class CambiosTests
 
     <Test, Order(21)>
     Public Sub Taboas_ExecutarDNSDendeOutraVistaNonEncolaAsSuasColumnas()
-        frmMain.tsbTables.PerformClick()
-        Dim ft As frmTables = CType(Utils.GetOpenForm("frmTables"), frmTables)
-        ft.cbMostrar.SelectedIndex = 0
-        ft.buMostrar.PerformClick()
-        For Each it As ListViewItem In ft.lvResults.Items
-            it.Checked = it.Text = "marca-demo.eu"
-        Next
-        ft.chkDNSServers.Checked = True
-        ft.txDNSChange1.Text = "ns1.nuevo-dns.example"
+        Dim ft As frmTables = TaboasDNS(0, "marca-demo.eu")
         Dim lv As ListView = Tarefas().lvPending
         Dim iTarefas As Integer = lv.Items.Count
         Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
@@ -474,6 +458,22 @@ Public Class CambiosTests
         End Try
         EsperarExecutor(thAntes)
     End Sub
+
+    ''' <summary>
+    ''' A xanela de táboas na vista dada, cos dominios marcados e o primeiro servidor DNS escrito.
+    ''' </summary>
+    Private Function TaboasDNS(iVista As Integer, ParamArray asDominios() As String) As frmTables
+        frmMain.tsbTables.PerformClick()
+        Dim ft As frmTables = CType(Utils.GetOpenForm("frmTables"), frmTables)
+        ft.cbMostrar.SelectedIndex = iVista
+        ft.buMostrar.PerformClick()
+        For Each it As ListViewItem In ft.lvResults.Items
+            it.Checked = asDominios.Contains(it.Text)
+        Next
+        ft.chkDNSServers.Checked = True
+        ft.txDNSChange1.Text = "ns1.nuevo-dns.example"
+        Return ft
+    End Function
 
     Private Function Executar1(t As ToExecute) As ToExecute
         Dim thAntes As Threading.Thread = ForAll.thThreadingUpdate
