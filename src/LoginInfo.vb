@@ -178,7 +178,7 @@ Partial Public Class LoginInfo
                 Next
             Catch ex As Exception
             End Try
-            RaiseLoadedPendignTasks()
+            RaiseLoadedPendingTasks()
         End If
     End Sub
 
@@ -219,7 +219,7 @@ Partial Public Class LoginInfo
             If bLock Then MutexUnlock(muLoading, "RemoveAtROWS")
             ClearMemory()
         End Try
-        RaiseLoadedPendignTasks()
+        RaiseLoadedPendingTasks()
     End Sub
     Public Function LoadTasksFor(strDomain As String) As Boolean
         Dim row, rows() As DataRow

@@ -5,7 +5,7 @@ Module Utils
   <DllImport("kernel32.dll", SetLastError:=True, CharSet:=CharSet.Auto)>
   Private Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
   End Function
-  Public bLogMutext As Boolean = False
+  Public bLogMutex As Boolean = False
   Private strCryptKey As String = My.User.Name
   Public Sub ClearMemory()
     Try
@@ -549,11 +549,11 @@ Module Utils
 #End Region
 
 #Region "Events"
-  Private oLogFile As New Object
+  Private oLogFileLock As New Object
   Public Event WriteToLog(ByVal strText As String, ByVal info As MsgBoxStyle)
   Public Sub WriteLog(ByVal strMsg As String, Optional bAllwaysWrite As Boolean = False, Optional info As MsgBoxStyle = MsgBoxStyle.Information)
     Dim strLogFile As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData.Substring(0, My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Log.inf"
-    SyncLock oLogFile
+    SyncLock oLogFileLock
       File.AppendAllText(strLogFile, Now.ToShortDateString & " " & Now.ToShortTimeString & vbTab & System.Enum.GetName(GetType(MsgBoxStyle), info) & vbTab & strMsg & vbNewLine)
     End SyncLock
     If ForAll.Log OrElse bAllwaysWrite Then
@@ -568,7 +568,7 @@ Module Utils
   End Sub
 
   Public Event LoadedPendingTasks()
-  Public Sub RaiseLoadedPendignTasks()
+  Public Sub RaiseLoadedPendingTasks()
     RaiseEvent LoadedPendingTasks()
   End Sub
 
@@ -595,10 +595,10 @@ Module Utils
 
   Private Sub ToggleLock(mu As Threading.Mutex, bLock As Boolean, strWhere As String)
     If bLock Then
-      If bLogMutext Then WriteLog("BLOQUEA " & vbTab & strWhere)
+      If bLogMutex Then WriteLog("BLOQUEA " & vbTab & strWhere)
       mu.WaitOne()
     Else
-      If bLogMutext Then WriteLog("DESBLOQUEA " & vbTab & strWhere)
+      If bLogMutex Then WriteLog("DESBLOQUEA " & vbTab & strWhere)
       mu.ReleaseMutex()
     End If
   End Sub

@@ -9,7 +9,7 @@ Module Utils2
         Return My.Computer.Registry.CurrentUser.CreateSubKey(k_RegistryPath & strLogin)
     End Function
 
-    Public Sub UpdateOptionRegistry(ByVal strLogin As String, ByVal strName As String, ByVal oValue As Object, ByVal x As Object)
+    Public Sub UpdateOptionRegistry(ByVal strLogin As String, ByVal strName As String, ByVal oValue As Object, ByVal oUnused As Object)
         Using key = GetLoginKey(strLogin)
             key.SetValue(strName, CStr(oValue))
         End Using
@@ -21,7 +21,7 @@ Module Utils2
         End Using
     End Function
 
-    Public Sub DelOptionRegistry(ByVal strLogin As String, ByVal strName As String, ByVal x As Object)
+    Public Sub DelOptionRegistry(ByVal strLogin As String, ByVal strName As String, ByVal oUnused As Object)
         Using key = GetLoginKey(strLogin)
             key.DeleteValue(strName, False)
         End Using

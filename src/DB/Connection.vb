@@ -104,7 +104,7 @@ Public Class Connection
             Dim sqlDA As SqlCeDataAdapter
 
             sqlDA = New SqlCeDataAdapter(strCommand, InstConnection)
-            Dim x As SqlCeCommandBuilder = New SqlCeCommandBuilder(sqlDA)
+            Dim sqlCB As SqlCeCommandBuilder = New SqlCeCommandBuilder(sqlDA)
             ' AddWithKey also loads primary key information into the table schema.
             sqlDA.MissingSchemaAction = MissingSchemaAction.AddWithKey
             sqlDA.Fill(ds, strTableName)

@@ -12,7 +12,7 @@ Public Module XmlRpc
     Private bWriteLog As Boolean = False
     Private httpsProtocol As SecurityProtocolType = SecurityProtocolType.Tls Or SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls12
     ''' <summary>
-    ''' Devolve o õmidador com o nome correcto das ações
+    ''' Devolve o comando com o nome correcto das ações
     ''' </summary>
     ''' <param name="eTipoCambio"></param>
     ''' <param name="value"></param>
@@ -90,13 +90,13 @@ Public Module XmlRpc
             oResp.Tables.Add("Tasks", New TableDefinition(oResp.Token, "Tasks", "local", New List(Of ColumnDefinition))) 'Crea a táboa local
             oResp.Tables.Add("TasksValues", New TableDefinition(oResp.Token, "TasksValues", "local", New List(Of ColumnDefinition))) 'Crea a táboa local
             Return oResp
-        Catch exception2 As WebException
+        Catch ex As WebException
             MsgBox(My.Resources.Translates.WebException, MsgBoxStyle.Exclamation)
             Return Nothing
-        Catch ex2 As System.Threading.ThreadAbortException
+        Catch ex As System.Threading.ThreadAbortException
             Return Nothing
-        Catch ex2 As Exception
-            WriteLog(String.Format(My.Resources.Translates.XMLRPC_Exception_Auth, ex2.GetType().ToString(), ex2.Message), True, MsgBoxStyle.Critical)
+        Catch ex As Exception
+            WriteLog(String.Format(My.Resources.Translates.XMLRPC_Exception_Auth, ex.GetType().ToString(), ex.Message), True, MsgBoxStyle.Critical)
             Return Nothing
         End Try
     End Function
@@ -214,13 +214,13 @@ NonTratoOValor:
                 GoTo carga
             End If
             Return True
-        Catch exception2 As WebException
+        Catch ex As WebException
             MsgBox(My.Resources.Translates.WebException, MsgBoxStyle.Exclamation)
             Return False
-        Catch ex3 As System.Threading.ThreadAbortException
+        Catch ex As System.Threading.ThreadAbortException
             Return False
-        Catch ex2 As Exception
-            WriteLog(String.Format(My.Resources.Translates.XMLRPC_Exception_Data, ex2.GetType().ToString(), ex2.Message), True, MsgBoxStyle.Critical)
+        Catch ex As Exception
+            WriteLog(String.Format(My.Resources.Translates.XMLRPC_Exception_Data, ex.GetType().ToString(), ex.Message), True, MsgBoxStyle.Critical)
             Return False
         End Try
     End Function
@@ -265,13 +265,13 @@ NonTratoOValor:
             actLogin.Tables("TasksValues").Columns.Add(New ColumnDefinition("[Key]", "varchar(256)", "", "", "", "NO"))
             actLogin.Tables("TasksValues").Columns.Add(New ColumnDefinition("value", "text", "", "", "", "NO"))
             Return True
-        Catch exception2 As WebException
+        Catch ex As WebException
             MsgBox(My.Resources.Translates.WebException, MsgBoxStyle.Exclamation)
             Return False
-        Catch ex3 As System.Threading.ThreadAbortException
+        Catch ex As System.Threading.ThreadAbortException
             Return False
-        Catch ex2 As Exception
-            WriteLog(String.Format(My.Resources.Translates.XMLRPC_Exception_Structure, ex2.GetType().ToString(), ex2.Message), True, MsgBoxStyle.Critical)
+        Catch ex As Exception
+            WriteLog(String.Format(My.Resources.Translates.XMLRPC_Exception_Structure, ex.GetType().ToString(), ex.Message), True, MsgBoxStyle.Critical)
             Return False
         End Try
     End Function
@@ -340,13 +340,13 @@ NonTratoOValor:
             End Select
             ServicePointManager.SecurityProtocol = httpsProtocol
             Return proxy.ExecuteCommand(actLogin.Login, actLogin.Password, strDominio, strCommand, strNewValues)
-        Catch exception2 As WebException
+        Catch ex As WebException
             ' The message is returned, not shown, so the caller decides how to report it.
             Return My.Resources.Translates.WebException
-        Catch ex3 As System.Threading.ThreadAbortException
+        Catch ex As System.Threading.ThreadAbortException
             Return My.Resources.Translates.Se_ha_cancelado_la_ejecucion_del_proceso
-        Catch ex2 As Exception
-            Dim strError As String = String.Format(My.Resources.Translates.XMLRPC_Exception_Command, ex2.GetType().ToString(), ex2.Message)
+        Catch ex As Exception
+            Dim strError As String = String.Format(My.Resources.Translates.XMLRPC_Exception_Command, ex.GetType().ToString(), ex.Message)
             WriteLog(strError, True, MsgBoxStyle.Critical)
             Return strError
         End Try
