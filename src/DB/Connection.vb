@@ -195,7 +195,7 @@ Public Class Connection
         Else
             Dim strValue As String = Utils.SafeCString(oVal, False)
             ' A comma decimal separator becomes a dot, so "1,5" becomes 1.5.
-            If strValue <> Nothing AndAlso Utils.SafeCString(strValue, False).Contains(",") Then Return strValue.Replace(",", ".")
+            If strValue <> Nothing AndAlso strValue.Contains(",") Then Return strValue.Replace(",", ".")
             Return oVal
         End If
     End Function

@@ -21,8 +21,7 @@ Public Module ConnectionUtils
             Case GetType(SqlTypes.SqlDateTime).ToString
                 ' A null or out-of-range SqlDateTime becomes Nothing. Milliseconds are dropped.
                 If o.IsNull Or Not o.IsValidDateTime Then Return Nothing
-                Dim oNewODateTime As DateTime = New DateTime(o.Year, o.Month, o.Day, o.Hour, o.Minute, o.Second)
-                Return oNewODateTime
+                Return New DateTime(o.Year, o.Month, o.Day, o.Hour, o.Minute, o.Second)
 
             Case GetType(Double).ToString
                 Return Utils.SafeCDec(o)

@@ -144,7 +144,7 @@ carga:
                 vfilter = vfilter.toarray
                 intStart = 0
             Else
-                vfilter = CType(oFilterValues, Object)
+                vfilter = oFilterValues
                 strFilterValues = CType(vfilter, String)
             End If
             Do
