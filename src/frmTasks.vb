@@ -216,7 +216,7 @@ Public Class frmTasks
         Next
     End Sub
 
-    Private Sub lvPending_ContextMenuStripChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmLv.Opening
+    Private Sub cmLv_Opening(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmLv.Opening
         tsmiRetry.Enabled = False
         For Each item As ListViewItem In lvPending.SelectedItems
             If item.Tag.estado = TipoEstado.Error Then tsmiRetry.Enabled = True : Exit Sub
