@@ -14,12 +14,12 @@ Public Class ToExecute
     Public Values
     Public ItemInListView As ListViewItem
 
-    Public Sub New(ByVal strDomain As String, ByVal eAction As XmlRpc.TipoCambio, ByVal oValues As Object, Optional ByVal iIdSaved As List(Of Int32) = Nothing)
+    Public Sub New(ByVal strDomain As String, ByVal eAction As XmlRpc.TipoCambio, ByVal oValues As Object, Optional ByVal lIdSaved As List(Of Int32) = Nothing)
         Domain = strDomain
         Action = eAction
         Values = oValues
         Inserted = Now()
-        IdSaved = iIdSaved
+        IdSaved = lIdSaved
     End Sub
 End Class
 End Namespace
