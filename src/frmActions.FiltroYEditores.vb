@@ -463,11 +463,11 @@ Partial Public Class frmActions
         If IsSameAsNothingContact(cntNew) = False AndAlso cntNew Is Nothing = False Then
 
             'Es un dominio Europeo y no se cambia ni First ni LastNAme
-            Dim bIsEuropean As Boolean = Not (strDomain.ToLower.EndsWith(".es") Or strDomain.ToLower.EndsWith(".eu"))
+            Dim bIsNotEuropean As Boolean = Not (strDomain.ToLower.EndsWith(".es") Or strDomain.ToLower.EndsWith(".eu"))
             ' For domains not ending in .es or .eu the new first and last names are passed. For
             ' .es and .eu domains the old value is passed as both old and new, so the new names
             ' are not applied.
-            If bIsEuropean Then
+            If bIsNotEuropean Then
                 AddValueForContactProperty(lValues, strContactType & "FirstName", cntOld.FirstName, cntNew.FirstName)
                 AddValueForContactProperty(lValues, strContactType & "LastName", cntOld.LastName, cntNew.LastName)
             Else
@@ -484,7 +484,7 @@ Partial Public Class frmActions
             AddValueForContactProperty(lValues, strContactType & "EmailAddress", cntOld.EmailAddress, cntNew.EmailAddress)
             ' Same .es/.eu split as the names: only domains outside those two endings pass the new
             ' organization name.
-            If bIsEuropean Then
+            If bIsNotEuropean Then
                 AddValueForContactProperty(lValues, strContactType & "OrganizationName", cntOld.OrganizationName, cntNew.OrganizationName)
             Else
                 AddValueForContactProperty(lValues, strContactType & "OrganizationName", cntOld.OrganizationName, cntOld.OrganizationName)

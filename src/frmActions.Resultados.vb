@@ -158,7 +158,7 @@ Partial Public Class frmActions
         buMostrar_Click(Nothing, Nothing)
 
 
-        Dim cbItem As DataTable = DH.Conexion.GetTable(
+        Dim dtDNS As DataTable = DH.Conexion.GetTable(
                 String.Format("SELECT distinct dns1 as DNS " &
                              "FROM {0}t3 AS t3 " &
                              " UNION " &
@@ -203,7 +203,7 @@ Partial Public Class frmActions
         Dim sValue As Object
         Dim cqsC As New Windows.Forms.AutoCompleteStringCollection
 
-        For Each dRow In cbItem.Rows
+        For Each dRow In dtDNS.Rows
             sValue = ConnectionUtils.GetValue(dRow.Item("DNS"))
             If sValue <> Nothing Then
                 cbDNS.Items.Add(sValue)

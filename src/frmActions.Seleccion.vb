@@ -17,7 +17,7 @@ Partial Public Class frmActions
 
         Dim pendingsSelected As New Tasks.Pendings
         Dim dictTiposCambio_TiposAccion As New Dictionary(Of XmlRpc.TipoCambio, List(Of Tasks.TipoAccion))
-        Dim intCountDominiosElegidos As Integer
+        Dim intCountFilasDNS As Integer
         Dim dictDomainsResults As New Dictionary(Of String, List(Of ListViewItem))
 
         'Devolvemos los datos para aplionar a la selección: Copiamos las listas para no perder las selecionadas
@@ -27,7 +27,7 @@ Partial Public Class frmActions
         ' adds rows at n=1 and n=2, and the counter becomes 3. A second domain with four compares
         ' slots 1 to 3, adds a fourth row at n=3, and since 3 < 4 rows that slot gets
         ' distintValues.
-        intCountDominiosElegidos = 0
+        intCountFilasDNS = 0
         'MODIFICANDO DNSs
         Dim bMasDominiosThanDns As Boolean = False
 
@@ -60,8 +60,8 @@ Partial Public Class frmActions
                                                 chkDNSServers.Checked = True
                                                 Dim n As Integer = 1
                                                 For Each kvp As Serializing.KeyValue In tp(eTipoCambio)(eTipoAccion).Values
-                                                    If intCountDominiosElegidos = 0 _
-                                                        Or intCountDominiosElegidos >= flpDNSs.Controls.Count / 2 _
+                                                    If intCountFilasDNS = 0 _
+                                                        Or intCountFilasDNS >= flpDNSs.Controls.Count / 2 _
                                                     Then
                                                         ' The key must have at least three characters, and
                                                         ' the rest must name an existing txDNSChange
@@ -83,7 +83,7 @@ Partial Public Class frmActions
                                                 Next 'dnss
                                                 ' Stores the row count so the next domain's servers
                                                 ' are compared against these rows.
-                                                intCountDominiosElegidos = flpDNSs.Controls.Count / 2
+                                                intCountFilasDNS = flpDNSs.Controls.Count / 2
 
                                             End If
 

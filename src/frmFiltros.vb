@@ -31,9 +31,9 @@ Public Class frmFiltros
         dictTipoBusqueda.Add(My.Resources.Translates.contiene, "LIKE '%{0}%'")
         dictTipoBusqueda.Add(My.Resources.Translates.no_contiene, "NOT LIKE '%{0}%'")
         dictTipoBusqueda.Add(My.Resources.Translates.termina_en, "LIKE '%{0}'")
-        For Each tt In dictTipoBusqueda.Keys
-            cbDominio.Items.Add(tt)
-            cbContactoFiltro.Items.Add(tt)
+        For Each strBusqueda In dictTipoBusqueda.Keys
+            cbDominio.Items.Add(strBusqueda)
+            cbContactoFiltro.Items.Add(strBusqueda)
         Next
         cbDominio.SelectedIndex = 0
         cbContactoFiltro.SelectedIndex = 0
@@ -48,39 +48,39 @@ Public Class frmFiltros
         dictTipoContacto.Add(My.Resources.Translates.soporte, "tech")
         dictTipoContacto.Add(My.Resources.Translates.email_registrante, "registrant")
         dictTipoContacto.Add(My.Resources.Translates.email_del_admin, "admin")
-        For Each tt In dictTipoContacto.Keys
-            cbContactoTipo.Items.Add(tt)
+        For Each strBusqueda In dictTipoContacto.Keys
+            cbContactoTipo.Items.Add(strBusqueda)
         Next
         cbContactoTipo.SelectedIndex = 0
 
         Dim sOrderdEstado As New List(Of String)
-        For Each u In ForAll.TranslateEstado.Values
-            sOrderdEstado.Add(u)
+        For Each strEstado In ForAll.TranslateEstado.Values
+            sOrderdEstado.Add(strEstado)
         Next
         sOrderdEstado.Sort()
         cbEstado.Items.Clear()
-        For Each u In sOrderdEstado
-            cbEstado.Items.Add(u)
+        For Each strEstado In sOrderdEstado
+            cbEstado.Items.Add(strEstado)
         Next
         cbEstado.SelectedIndex = 0
         sOrderdEstado.Clear()
         ' Several product types can share one label, so duplicate labels are dropped here.
         ' GetFiltro maps the label back to every matching key.
-        For Each u In ForAll.TranslateTipoProducto.Values
-            If Not sOrderdEstado.Contains(u) Then
-                sOrderdEstado.Add(u)
+        For Each strProducto In ForAll.TranslateTipoProducto.Values
+            If Not sOrderdEstado.Contains(strProducto) Then
+                sOrderdEstado.Add(strProducto)
             End If
         Next
         sOrderdEstado.Sort()
         cbExtension.Items.Clear()
-        For Each u In sOrderdEstado
-            cbExtension.Items.Add(u)
+        For Each strProducto In sOrderdEstado
+            cbExtension.Items.Add(strProducto)
         Next
         cbExtension.SelectedIndex = 0
 
         ' The same DNS collection fills the drop-down items and the autocomplete source.
-        For Each u As String In strAvailableDNS
-            Me.cbDNS.Items.Add(u)
+        For Each strDNS As String In strAvailableDNS
+            Me.cbDNS.Items.Add(strDNS)
         Next
         cbDNS.AutoCompleteCustomSource = strAvailableDNS
         bIgnoreChanges = False
@@ -198,22 +198,22 @@ Public Class frmFiltros
             Dim extension As New List(Of String)
             ' Every key with the chosen label goes into the IN list, for example two types with
             ' one label give IN ('a','b').
-            For Each t In ForAll.TranslateTipoProducto
-                If t.Value = cbExtension.Text Then extension.Add(t.Key)
+            For Each kvp In ForAll.TranslateTipoProducto
+                If kvp.Value = cbExtension.Text Then extension.Add(kvp.Key)
             Next
             oFiltros.Add("tabla.tipo_producto IN ('" & String.Join("','", extension.ToArray) & "')")
             lResumenToReturn.Add("Extensión: " & cbExtension.Text)
         End If
         'chkEstado - .Checked Estado.
         If chkEstado.Checked Then
-            Dim listEstado As String = Nothing
-            For Each u In ForAll.TranslateEstado
-                If u.Value = cbEstado.Text Then
-                    listEstado = u.Key : Exit For
+            Dim strEstado As String = Nothing
+            For Each kvp In ForAll.TranslateEstado
+                If kvp.Value = cbEstado.Text Then
+                    strEstado = kvp.Key : Exit For
                 End If
             Next
-            oFiltros.Add("tabla.estado ='" & listEstado & "'")
-            lResumenToReturn.Add("Estado del dominio: " & ForAll.TranslateEstado(listEstado))
+            oFiltros.Add("tabla.estado ='" & strEstado & "'")
+            lResumenToReturn.Add("Estado del dominio: " & ForAll.TranslateEstado(strEstado))
         End If
         'chkDNS.Checked && cbDNS.Text
         If chkDNS.Checked Then

@@ -713,9 +713,9 @@ Public Class frmTables
             miDictin.Add("nif", objContact.Identificacion)
 
             ' Reads the domain's current contact for this role to fill gaps in the edited one.
-            Dim rsTecnico As DataTable = DH.Conexion.GetTable(String.Format("SELECT * FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON t3.{1}=t4.id WHERE t3.dominio='{2}'", _
+            Dim rsContacto As DataTable = DH.Conexion.GetTable(String.Format("SELECT * FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON t3.{1}=t4.id WHERE t3.dominio='{2}'", _
                                                                             actLogin.Token, strContact, strDomain.Replace("'", "''")), "t3", True)
-            If rsTecnico.Rows.Count > 0 Then
+            If rsContacto.Rows.Count > 0 Then
                 ' Indexing with ElementAt lets values be replaced inside the loop. A For Each over
                 ' the dictionary would throw on the assignment.
                 For j As Integer = 0 To miDictin.Count - 1
@@ -723,7 +723,7 @@ Public Class frmTables
                     ' Fields left as "<varios>" or empty keep each domain's stored value. The keys
                     ' must equal the contact table's column names.
                     If miDictin.Item(strKey) = "<varios>" Or miDictin.Item(strKey) = Nothing Then
-                        miDictin.Item(strKey) = DB.ConnectionUtils.GetValue(rsTecnico.Rows(0).Item(strKey))
+                        miDictin.Item(strKey) = DB.ConnectionUtils.GetValue(rsContacto.Rows(0).Item(strKey))
                         ' Every field is sent as a string, never Nothing.
                         If miDictin.Item(strKey) = Nothing Then miDictin.Item(strKey) = ""
                     End If
