@@ -248,7 +248,7 @@ Partial Public Class frmActionsWithInfo
     ' A Case Nothing branch also matches "", so empty input adds no key. distintValues or "-2"
     ' keeps the old value, and "<Eliminar_Valor>" stores Nothing to clear the field.
     Select Case strNew
-      Case My.Resources.Translates.distintValues, CStr(-2)
+      Case My.Resources.Translates.distintValues, CStr(TriState.UseDefault)
         If strOld = Nothing Then Exit Sub
         lValues.Add(strKey, strOld)
       Case "<Eliminar_Valor>"
