@@ -30,8 +30,7 @@ Partial Public Class frmActions
             ' bwLoader calls this from its worker thread, so the change is marshalled to the UI
             ' thread.
             If Me.lvResults.InvokeRequired Then
-                Dim args As Object() = {i}
-                Me.lvResults.Invoke(Me.dlgToListViewItem, args)
+                Me.lvResults.Invoke(Me.dlgToListViewItem, New Object() {i})
             Else
                 ChangeBackColorListViewItem(i)
             End If
