@@ -50,8 +50,8 @@ Public Class frmClasificacion
         For Each etiqueta As String In ForAll.actLogin.Etiquetas.Keys
             lvCategorias.Items.Add(etiqueta)
         Next
-        Dim TTD As New Thread(AddressOf RefreshDomains)
-        TTD.Start()
+        Dim thRefreshDomains As New Thread(AddressOf RefreshDomains)
+        thRefreshDomains.Start()
     End Sub
 
     ''' <summary>

@@ -31,9 +31,9 @@ Public Class frmContact
 #End Region
 
     Friend Shadows Function Show(ByVal eType As Tasks.TipoAccion, ByVal cnt As Contact, _
-                                 ByVal lDomains As List(Of String), Optional containsEuEs As Integer = 0) As Contact
+                                 ByVal lDomains As List(Of String), Optional iCountEuEs As Integer = 0) As Contact
 
-        iTotalEuEs = containsEuEs
+        iTotalEuEs = iCountEuEs
         eTipoAccion = eType
         lOriDomains = lDomains
         cntOri = cnt
@@ -151,7 +151,7 @@ Public Class frmContact
         End If
     End Function
 
-    Private Sub txOrganizationName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txPostalCode.KeyDown, txPhone.KeyDown, _
+    Private Sub txs_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txPostalCode.KeyDown, txPhone.KeyDown, _
                                                                                                                             txOrganizationName.KeyDown, txFirstName.KeyDown, _
                                                                                                                             txLastName.KeyDown, txFax.KeyDown, _
                                                                                                                             txEmailAddress.KeyDown, txCountry.KeyDown, _
@@ -234,7 +234,7 @@ Public Class frmContact
             Next
         Else
             Dim dt As DataTable = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT dominio, t4.* FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON t3.{1}=t4.id", ForAll.actLogin.Token, dictContacts(eType).Key), "t3", True)
-            Dim lDataRefact As DataRow() = dt.Select("Dominio in ('" & String.Join("','", lOriDomains.Select(Function(d) Replace(d, "'", "''")).ToArray) & "')")
+            Dim drsDomains As DataRow() = dt.Select("Dominio in ('" & String.Join("','", lOriDomains.Select(Function(d) Replace(d, "'", "''")).ToArray) & "')")
 
             For Each kvFields As KeyValue In ColFieldsContacts
                 Dim strData As String = GetValueFromCnt(cnt, kvFields.Value)
@@ -242,10 +242,10 @@ Public Class frmContact
 
                 Select Case strData
                     Case Nothing
-                        If lDataRefact.Count > 1 Then
+                        If drsDomains.Count > 1 Then
                             Dim strAux As String = Nothing
-                            For i As Integer = 0 To lDataRefact.Length - 1
-                                strData = DB.ConnectionUtils.GetValue(lDataRefact(i).Item(kvFields.Key))
+                            For i As Integer = 0 To drsDomains.Length - 1
+                                strData = DB.ConnectionUtils.GetValue(drsDomains(i).Item(kvFields.Key))
                                 ' An empty first value counts as not yet set. Values "", "x" give
                                 ' "x", while "x", "y" give the "different values" text.
                                 If strAux = Nothing Then
@@ -256,10 +256,10 @@ Public Class frmContact
                                 End If
                             Next
                             strValue = strAux
-                        ElseIf lDataRefact.Count = 1 Then
+                        ElseIf drsDomains.Count = 1 Then
                             ' The one matching row gives the field; no rows leave it Nothing, as above.
                             Try
-                                strValue = DB.ConnectionUtils.GetValue(lDataRefact(0).Item(kvFields.Key))
+                                strValue = DB.ConnectionUtils.GetValue(drsDomains(0).Item(kvFields.Key))
                             Catch ex As Exception
                                 MsgBox(String.Format(My.Resources.Translates.No_se_pueden_modificar_los_datos_del_contacto_tal, dictContacts(eType).Value), MsgBoxStyle.Exclamation)
                                 Throw New Exception
@@ -288,7 +288,7 @@ Public Class frmContact
         txOrganizationName.Text = cntData.OrganizationName
         txIdentificacion.Text = cntData.Identificacion
 
-        ' When the count passed as containsEuEs equals the number of domains, the name and
+        ' When the count passed as iCountEuEs equals the number of domains, the name and
         ' organization fields are locked.
         If iTotalEuEs = lOriDomains.Count Then
             txFirstName.ReadOnly = True

@@ -8,7 +8,7 @@ Public Class frmInfoDominioShort
         ' the resource texts used below.
         My.Application.ChangeCulture(My.Application.Culture.Name)
         My.Application.ChangeUICulture(My.Application.UICulture.Name)
-        Dim tbT3 As DataTable = Nothing
+        Dim tbDatos As DataTable = Nothing
         Text = String.Format(My.Resources.Translates.Informacion_del_dominio_tal, strDomain)
         ' The domain name is placed inside quoted SQL literals below, so each single quote is
         ' doubled; "a'b" becomes "a''b".
@@ -29,37 +29,37 @@ Public Class frmInfoDominioShort
             End Select
             If tipo = Nothing Then Continue For
 
-            tbT3 = ForAll.DH.Conexion.GetTable(String.Format("SELECT t4.* FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON t3.{1}=t4.id WHERE t3.dominio='{2}'", ForAll.actLogin.Token, tipo, strDomainSql), "t3", True)
+            tbDatos = ForAll.DH.Conexion.GetTable(String.Format("SELECT t4.* FROM {0}t3 AS t3 INNER JOIN {0}t4 AS t4 ON t3.{1}=t4.id WHERE t3.dominio='{2}'", ForAll.actLogin.Token, tipo, strDomainSql), "t3", True)
             ' A tab's Tag is set only when exactly one contact row matches. With zero or several
             ' rows the Tag stays Nothing, and that tab shows an empty panel.
-            If tbT3.Rows.Count = 1 Then
+            If tbDatos.Rows.Count = 1 Then
                 ' The tab page is found by name: the enum name minus "Contact", prefixed with
                 ' "tp", so ContactTech maps to "tpTech". Renaming an enum member or a tab page
                 ' breaks this lookup.
                 TabControl1.Controls("tp" & [Enum].GetName(GetType(Tasks.TipoAccion), act).Replace("Contact", Nothing)).Tag = _
-                 New Contact(DB.ConnectionUtils.GetValue(tbT3.Rows(0)("nombre")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("apellidos")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("direccion")), _
-                                         DB.ConnectionUtils.GetValue(tbT3.Rows(0)("poblacion")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("pais")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("provincia")), _
-                                         DB.ConnectionUtils.GetValue(tbT3.Rows(0)("cp")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("telefono")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("fax")), _
-                                         DB.ConnectionUtils.GetValue(tbT3.Rows(0)("email_contacto")), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("empresa")), _
-                                         DB.ConnectionUtils.GetValue(tbT3.Rows(0)("nif")))
+                 New Contact(DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("nombre")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("apellidos")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("direccion")), _
+                                         DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("poblacion")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("pais")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("provincia")), _
+                                         DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("cp")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("telefono")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("fax")), _
+                                         DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("email_contacto")), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("empresa")), _
+                                         DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("nif")))
             End If
         Next
         ' The registrant tab is already selected, so no SelectedIndexChanged fires for it at load;
         ' its contact is filled in here instead.
         buContacts_Click(tpRegistrant, Nothing)
 
-        tbT3 = ForAll.DH.Conexion.GetTable(String.Format("SELECT * FROM {0}t3 AS t3 WHERE t3.dominio='{1}'", ForAll.actLogin.Token, strDomainSql), "t3", True)
-        If tbT3.Rows.Count = 1 Then
-            For Each col As DataColumn In tbT3.Columns
+        tbDatos = ForAll.DH.Conexion.GetTable(String.Format("SELECT * FROM {0}t3 AS t3 WHERE t3.dominio='{1}'", ForAll.actLogin.Token, strDomainSql), "t3", True)
+        If tbDatos.Rows.Count = 1 Then
+            For Each col As DataColumn In tbDatos.Columns
                 If IsValidColumn("t3", col.Caption) Then
-                    Dim v As Object = DB.ConnectionUtils.GetValue(tbT3.Rows(0)(col.Caption))
+                    Dim v As Object = DB.ConnectionUtils.GetValue(tbDatos.Rows(0)(col.Caption))
                     If v <> Nothing Then
                         If col.Caption.StartsWith("dns") Then
                             Try
                                 ' The column name picks the text box, so "dns3" fills txDNS3. A
                                 ' dns column with no matching box fails here, the empty Catch
                                 ' drops it, and the remaining columns still load.
-                                Controls("tx" & col.Caption.ToUpper).Text = DB.ConnectionUtils.GetValue(tbT3.Rows(0)(col.Caption))
+                                Controls("tx" & col.Caption.ToUpper).Text = DB.ConnectionUtils.GetValue(tbDatos.Rows(0)(col.Caption))
                             Catch ex As Exception
                             End Try
                             Continue For
@@ -74,7 +74,7 @@ Public Class frmInfoDominioShort
                             Case "authcode"
                                 ' The transfer code is shown only while the domain's estado is
                                 ' "ok".
-                                If DB.ConnectionUtils.GetValue(tbT3.Rows(0)("estado")) = "ok" Then
+                                If DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("estado")) = "ok" Then
                                     txAuthCode.Text = v
                                 End If
                         End Select
@@ -83,12 +83,12 @@ Public Class frmInfoDominioShort
             Next
         End If
 
-        tbT3 = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT t1.autorenovacion, t1.autorenovacion_periodo, t5.id, t5.idtipo, t6.tipo FROM (SELECT t1.* FROM {0}t1 AS t1 INNER JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id WHERE t1.dominio ='{1}') AS t1 LEFT JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id LEFT JOIN {0}t5 AS t5 ON t10.facturacion_detalles_pago_id=t5.id LEFT JOIN {0}t6 AS t6 ON t5.idtipo=t6.id", ForAll.actLogin.Token, strDomainSql), "t5", False)
-        If Not tbT3 Is Nothing AndAlso tbT3.Rows.Count > 0 Then
-            Dim autorenovacion As Object = DB.ConnectionUtils.GetValue(tbT3.Rows(0)("autorenovacion"))
+        tbDatos = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT t1.autorenovacion, t1.autorenovacion_periodo, t5.id, t5.idtipo, t6.tipo FROM (SELECT t1.* FROM {0}t1 AS t1 INNER JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id WHERE t1.dominio ='{1}') AS t1 LEFT JOIN {0}t10 AS t10 ON t1.facturacion_id=t10.facturacion_id LEFT JOIN {0}t5 AS t5 ON t10.facturacion_detalles_pago_id=t5.id LEFT JOIN {0}t6 AS t6 ON t5.idtipo=t6.id", ForAll.actLogin.Token, strDomainSql), "t5", False)
+        If Not tbDatos Is Nothing AndAlso tbDatos.Rows.Count > 0 Then
+            Dim autorenovacion As Object = DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("autorenovacion"))
             ' A missing autorenovacion value counts as enabled, the same as "s" in any case.
             If autorenovacion Is Nothing OrElse autorenovacion.ToString.ToLower = "s" Then
-                Dim idTipoPago As Object = DB.ConnectionUtils.GetValue(tbT3.Rows(0)("idtipo"))
+                Dim idTipoPago As Object = DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("idtipo"))
                 lblAutoDom.Text = My.Resources.Translates.N
                 Dim tpago As String = Nothing
                 Dim consTP As String = "metodo.*"
@@ -106,7 +106,7 @@ Public Class frmInfoDominioShort
                         tpago = "t7"
                 End Select
                 ' Only the payment data the domain's billing record points to (t5.id).
-                Dim tbTipoPago As DataTable = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT {2} FROM {0}{1} AS metodo WHERE metodo.facturacion_detalles_id={3}", ForAll.actLogin.Token, tpago, consTP, SafeCInt(DB.ConnectionUtils.GetValue(tbT3.Rows(0)("id")), True)), "metodo", True)
+                Dim tbTipoPago As DataTable = ForAll.DH.Conexion.GetTable(String.Format("SELECT DISTINCT {2} FROM {0}{1} AS metodo WHERE metodo.facturacion_detalles_id={3}", ForAll.actLogin.Token, tpago, consTP, SafeCInt(DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("id")), True)), "metodo", True)
                 Dim lista As New List(Of String)
                 For Each fila As DataRow In tbTipoPago.Rows
                     For i As Integer = 0 To tbTipoPago.Columns.Count - 1
@@ -121,10 +121,10 @@ Public Class frmInfoDominioShort
                         End If
                     Next
                 Next
-                Dim p As Integer = SafeCInt(DB.ConnectionUtils.GetValue(tbT3.Rows(0)("autorenovacion_periodo")), False)
+                Dim p As Integer = SafeCInt(DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("autorenovacion_periodo")), False)
                 ' The plural text is used only when p > 1; 0 and 1 both get the singular. With p =
                 ' 3 the label reads "S, <3 months text> - <tipo>: <values joined by ' - '>".
-                lblAutoDom.Text = String.Format("{0}, {1} - {2}: {3}", My.Resources.Translates.S, String.Format(IIf(p > 1, My.Resources.Translates.Meses_tantos, My.Resources.Translates.Meses_un), p), DB.ConnectionUtils.GetValue(tbT3.Rows(0)("tipo")), String.Join(" - ", lista.ToArray))
+                lblAutoDom.Text = String.Format("{0}, {1} - {2}: {3}", My.Resources.Translates.S, String.Format(IIf(p > 1, My.Resources.Translates.Meses_tantos, My.Resources.Translates.Meses_un), p), DB.ConnectionUtils.GetValue(tbDatos.Rows(0)("tipo")), String.Join(" - ", lista.ToArray))
             Else
                 lblAutoDom.Text = My.Resources.Translates.N
             End If

@@ -83,17 +83,17 @@ Public Class frmPayMethod
         ' distintValues marker; a type they all share is kept.
         If dt.Rows.Count > 1 Then
             Dim sValue As String = Nothing
-            Dim sExtra As String = Nothing
+            Dim sType As String = Nothing
             For Each dr As DataRow In dt.Rows
                 If CStr(dr(0)) <> sValue Then
                     If sValue = Nothing Then sValue = CStr(dr(0)) Else sValue = My.Resources.Translates.distintValues
                 End If
-                If CStr(dr(1)) <> sExtra Then
-                    If sExtra = Nothing Then sExtra = CStr(dr(1)) Else sExtra = My.Resources.Translates.distintValues : Exit For
+                If CStr(dr(1)) <> sType Then
+                    If sType = Nothing Then sType = CStr(dr(1)) Else sType = My.Resources.Translates.distintValues : Exit For
                 End If
             Next
             ' As for one row: the type (column 1) is the key and the method (column 0) the value.
-            Return New KeyValue(sExtra, sValue)
+            Return New KeyValue(sType, sValue)
         Else
             Return New KeyValue(CStr(dt.Rows(0)(1)), dt.Rows(0)(0))
         End If
