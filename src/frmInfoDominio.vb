@@ -124,8 +124,7 @@ Public Class frmInfoDominio
         txIdentificacion.Text = sender.tag.Identificacion
     End Sub
     Private Sub lvMore_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvMore.ColumnClick
-        Dim oLV As ListView = CType(sender, ListView)
-        Utils.SortListView(oLV, sender.Columns(e.Column).Tag, e.Column, True)
+        Utils.SortListView(CType(sender, ListView), sender.Columns(e.Column).Tag, e.Column, True)
     End Sub
 
     ''' <summary>

@@ -155,8 +155,7 @@ Public Class frmInfoDominioShort
 
 
     Private Sub lvMore_ColumnClick(sender As Object, e As System.Windows.Forms.ColumnClickEventArgs)
-        Dim lv As ListView = DirectCast(sender, ListView)
-        SortListView(lv, sender.Columns(e.Column).Tag, e.Column, True)
+        SortListView(DirectCast(sender, ListView), sender.Columns(e.Column).Tag, e.Column, True)
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
