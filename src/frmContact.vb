@@ -158,9 +158,9 @@ Public Class frmContact
                                                                                                                             txCity.KeyDown, txAddress1.KeyDown, _
                                                                                                                             txStateProvince.KeyDown, txIdentificacion.KeyDown
         ' Keys with these KeyValue codes are swallowed in every contact field.
-        If e.KeyValue = 186 OrElse _
-           e.KeyValue = 220 OrElse _
-           e.KeyValue = 222 Then
+        If e.KeyValue = Keys.Oem1 OrElse _
+           e.KeyValue = Keys.Oem5 OrElse _
+           e.KeyValue = Keys.Oem7 Then
             e.SuppressKeyPress = True
         End If
         Console.WriteLine(e.KeyValue & vbTab & CInt(e.KeyCode))

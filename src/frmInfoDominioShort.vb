@@ -95,12 +95,12 @@ Public Class frmInfoDominioShort
                 ' Payment type 1, and any unlisted type, reads t7; type 2 reads t9 with a fixed
                 ' column list; type 4 reads t12.
                 Select Case CStr(idTipoPago)
-                    Case 1
+                    Case ModelSAT.PAYMETHODS.Contado
                         tpago = "t7"
-                    Case 2
+                    Case ModelSAT.PAYMETHODS.Tarjeta
                         tpago = "t9"
                         consTP = "metodo.facturacion_detalles_id, metodo.numero, metodo.ccv, metodo.titular, metodo.caducidad, metodo.comprobada"
-                    Case 4
+                    Case ModelSAT.PAYMETHODS.eMonedero
                         tpago = "t12"
                     Case Else
                         tpago = "t7"
