@@ -412,18 +412,18 @@ Partial Public Class frmActions
         Dim strContactType As String = System.Enum.GetName(GetType(solviLia.Tasks.TipoAccion), eContactType).Replace("Contact", Nothing)
         Return New Contact With
         {
-            .FirstName = lValues.GetValue(strContactType & "FirstName", "<Eliminar_Valor>"),
-            .LastName = lValues.GetValue(strContactType & "LastName", "<Eliminar_Valor>"),
-            .Address1 = lValues.GetValue(strContactType & "Address1", "<Eliminar_Valor>"),
-            .City = lValues.GetValue(strContactType & "City", "<Eliminar_Valor>"),
-            .Country = lValues.GetValue(strContactType & "Country", "<Eliminar_Valor>"),
-            .StateProvince = lValues.GetValue(strContactType & "StateProvince", "<Eliminar_Valor>"),
-            .PostalCode = lValues.GetValue(strContactType & "PostalCode", "<Eliminar_Valor>"),
-            .Phone = lValues.GetValue(strContactType & "Phone", "<Eliminar_Valor>"),
-            .Fax = lValues.GetValue(strContactType & "Fax", "<Eliminar_Valor>"),
-            .EmailAddress = lValues.GetValue(strContactType & "EmailAddress", "<Eliminar_Valor>"),
-            .OrganizationName = lValues.GetValue(strContactType & "OrganizationName", "<Eliminar_Valor>"),
-            .Identificacion = lValues.GetValue(strContactType & "Identificacion", "<Eliminar_Valor>"),
+            .FirstName = lValues.GetValue(strContactType & "FirstName", ForAll.k_DeleteValue),
+            .LastName = lValues.GetValue(strContactType & "LastName", ForAll.k_DeleteValue),
+            .Address1 = lValues.GetValue(strContactType & "Address1", ForAll.k_DeleteValue),
+            .City = lValues.GetValue(strContactType & "City", ForAll.k_DeleteValue),
+            .Country = lValues.GetValue(strContactType & "Country", ForAll.k_DeleteValue),
+            .StateProvince = lValues.GetValue(strContactType & "StateProvince", ForAll.k_DeleteValue),
+            .PostalCode = lValues.GetValue(strContactType & "PostalCode", ForAll.k_DeleteValue),
+            .Phone = lValues.GetValue(strContactType & "Phone", ForAll.k_DeleteValue),
+            .Fax = lValues.GetValue(strContactType & "Fax", ForAll.k_DeleteValue),
+            .EmailAddress = lValues.GetValue(strContactType & "EmailAddress", ForAll.k_DeleteValue),
+            .OrganizationName = lValues.GetValue(strContactType & "OrganizationName", ForAll.k_DeleteValue),
+            .Identificacion = lValues.GetValue(strContactType & "Identificacion", ForAll.k_DeleteValue),
             .CloneAdminData = lValues.GetValue(strContactType & "CloneAdminData", TriState.False)
         }
     End Function
@@ -434,7 +434,7 @@ Partial Public Class frmActions
         Dim objOldValue As Object = Nothing
         ' The old value is looked up only when the task already holds this key.
         If tsk.Values IsNot Nothing AndAlso tsk.Values.ContainsKey(strKey) Then
-            objOldValue = tsk.Values.GetValue(strKey, "<Eliminar_Valor>")
+            objOldValue = tsk.Values.GetValue(strKey, ForAll.k_DeleteValue)
         Else
             objOldValue = Nothing
         End If

@@ -133,9 +133,9 @@ Partial Public Class frmActions
                                 chkContactNic.Checked = True
                                 ' A missing key writes "<Eliminar_Valor>" through the merge rule,
                                 ' so it can also mix with other domains' handles.
-                                SetValueToControl(txContactNicAdmin, tp(eTipoCambio)(Tasks.TipoAccion.NicHandle).Values.GetValue("Admin", "<Eliminar_Valor>"))
-                                SetValueToControl(txContactNicBilling, tp(eTipoCambio)(Tasks.TipoAccion.NicHandle).Values.GetValue("Billing", "<Eliminar_Valor>"))
-                                SetValueToControl(txContactNicTech, tp(eTipoCambio)(Tasks.TipoAccion.NicHandle).Values.GetValue("Tech", "<Eliminar_Valor>"))
+                                SetValueToControl(txContactNicAdmin, tp(eTipoCambio)(Tasks.TipoAccion.NicHandle).Values.GetValue("Admin", ForAll.k_DeleteValue))
+                                SetValueToControl(txContactNicBilling, tp(eTipoCambio)(Tasks.TipoAccion.NicHandle).Values.GetValue("Billing", ForAll.k_DeleteValue))
+                                SetValueToControl(txContactNicTech, tp(eTipoCambio)(Tasks.TipoAccion.NicHandle).Values.GetValue("Tech", ForAll.k_DeleteValue))
                             Else
                                 AddTaskDoDict(dictTiposCambio_TiposAccion, eTipoCambio, Tasks.TipoAccion.NicHandle)
                             End If
@@ -150,7 +150,7 @@ Partial Public Class frmActions
                                     nudAutoAnos.Value = tp(eTipoCambio)(Tasks.TipoAccion.Autos).Values.GetValue("years", 1)
                                     ' The pay method Tag is overwritten, not merged, so the last
                                     ' domain with activation on sets it.
-                                    buAutoPayMethod.Tag = New Serializing.KeyValue(tp(eTipoCambio)(Tasks.TipoAccion.Autos).Values.GetValue("tipoId", "<Eliminar_Valor>"), tp(eTipoCambio)(Tasks.TipoAccion.Autos).Values.GetValue("metodoId", "<Eliminar_Valor>"))
+                                    buAutoPayMethod.Tag = New Serializing.KeyValue(tp(eTipoCambio)(Tasks.TipoAccion.Autos).Values.GetValue("tipoId", ForAll.k_DeleteValue), tp(eTipoCambio)(Tasks.TipoAccion.Autos).Values.GetValue("metodoId", ForAll.k_DeleteValue))
                                 End If
                             Else
                                 AddTaskDoDict(dictTiposCambio_TiposAccion, eTipoCambio, Tasks.TipoAccion.Autos)

@@ -20,7 +20,7 @@ Partial Public Class frmActions
             Case My.Resources.Translates.distintValues, CStr(TriState.UseDefault)
                 If strOld = Nothing Then Exit Sub
                 objValue = strOld
-            Case "<Eliminar_Valor>"
+            Case ForAll.k_DeleteValue
                 objValue = Nothing
             Case Nothing
                 Exit Sub

@@ -175,18 +175,18 @@ Partial Public Class frmActionsWithInfo
     Dim strContact As String = [Enum].GetName(GetType(Tasks.TipoAccion), eContactType).Replace("Contact", Nothing)
     Dim cnt As New Contact
 
-    cnt.FirstName = lValues.GetValue(strContact + "FirstName", "<Eliminar_Valor>")
-    cnt.LastName = lValues.GetValue(strContact + "LastName", "<Eliminar_Valor>")
-    cnt.Address1 = lValues.GetValue(strContact + "Address1", "<Eliminar_Valor>")
-    cnt.City = lValues.GetValue(strContact + "City", "<Eliminar_Valor>")
-    cnt.Country = lValues.GetValue(strContact + "Country", "<Eliminar_Valor>")
-    cnt.StateProvince = lValues.GetValue(strContact + "StateProvince", "<Eliminar_Valor>")
-    cnt.PostalCode = lValues.GetValue(strContact + "PostalCode", "<Eliminar_Valor>")
-    cnt.Phone = lValues.GetValue(strContact + "Phone", "<Eliminar_Valor>")
-    cnt.Fax = lValues.GetValue(strContact + "Fax", "<Eliminar_Valor>")
-    cnt.EmailAddress = lValues.GetValue(strContact + "EmailAddress", "<Eliminar_Valor>")
-    cnt.OrganizationName = lValues.GetValue(strContact + "OrganizationName", "<Eliminar_Valor>")
-    cnt.Identificacion = lValues.GetValue(strContact + "Identificacion", "<Eliminar_Valor>")
+    cnt.FirstName = lValues.GetValue(strContact + "FirstName", ForAll.k_DeleteValue)
+    cnt.LastName = lValues.GetValue(strContact + "LastName", ForAll.k_DeleteValue)
+    cnt.Address1 = lValues.GetValue(strContact + "Address1", ForAll.k_DeleteValue)
+    cnt.City = lValues.GetValue(strContact + "City", ForAll.k_DeleteValue)
+    cnt.Country = lValues.GetValue(strContact + "Country", ForAll.k_DeleteValue)
+    cnt.StateProvince = lValues.GetValue(strContact + "StateProvince", ForAll.k_DeleteValue)
+    cnt.PostalCode = lValues.GetValue(strContact + "PostalCode", ForAll.k_DeleteValue)
+    cnt.Phone = lValues.GetValue(strContact + "Phone", ForAll.k_DeleteValue)
+    cnt.Fax = lValues.GetValue(strContact + "Fax", ForAll.k_DeleteValue)
+    cnt.EmailAddress = lValues.GetValue(strContact + "EmailAddress", ForAll.k_DeleteValue)
+    cnt.OrganizationName = lValues.GetValue(strContact + "OrganizationName", ForAll.k_DeleteValue)
+    cnt.Identificacion = lValues.GetValue(strContact + "Identificacion", ForAll.k_DeleteValue)
     cnt.CloneAdminData = lValues.GetValue(strContact + "CloneAdminData", TriState.False)
 
     Return cnt
@@ -197,7 +197,7 @@ Partial Public Class frmActionsWithInfo
     If strValue = Nothing Then Exit Sub
     Dim objCurrentValue As Object = Nothing
     If tsk.Values IsNot Nothing AndAlso tsk.Values.ContainsKey(strKey) Then
-      objCurrentValue = tsk.Values.GetValue(strKey, "<Eliminar_Valor>")
+      objCurrentValue = tsk.Values.GetValue(strKey, ForAll.k_DeleteValue)
     Else
       objCurrentValue = Nothing
     End If
@@ -251,7 +251,7 @@ Partial Public Class frmActionsWithInfo
       Case My.Resources.Translates.distintValues, CStr(TriState.UseDefault)
         If strOld = Nothing Then Exit Sub
         lValues.Add(strKey, strOld)
-      Case "<Eliminar_Valor>"
+      Case ForAll.k_DeleteValue
         lValues.Add(strKey, Nothing)
       Case Nothing
       Case Else

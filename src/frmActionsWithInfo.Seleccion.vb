@@ -118,9 +118,9 @@ Partial Public Class frmActionsWithInfo
                         Case XmlRpc.TipoCambio.NicHandles
                             If dictOrd(fOrden).ContainsKey(Tasks.TipoAccion.NicHandle) Then
                                 Me.chkContactNic.Checked = True
-                                Call Me.SetValueToControl(Me.txContactNicAdmin, dictOrd(fOrden)(Tasks.TipoAccion.NicHandle).Values.GetValue("Admin", "<Eliminar_Valor>"))
-                                Call Me.SetValueToControl(Me.txContactNicBilling, dictOrd(fOrden)(Tasks.TipoAccion.NicHandle).Values.GetValue("Billing", "<Eliminar_Valor>"))
-                                Call Me.SetValueToControl(Me.txContactNicTech, dictOrd(fOrden)(Tasks.TipoAccion.NicHandle).Values.GetValue("Tech", "<Eliminar_Valor>"))
+                                Call Me.SetValueToControl(Me.txContactNicAdmin, dictOrd(fOrden)(Tasks.TipoAccion.NicHandle).Values.GetValue("Admin", ForAll.k_DeleteValue))
+                                Call Me.SetValueToControl(Me.txContactNicBilling, dictOrd(fOrden)(Tasks.TipoAccion.NicHandle).Values.GetValue("Billing", ForAll.k_DeleteValue))
+                                Call Me.SetValueToControl(Me.txContactNicTech, dictOrd(fOrden)(Tasks.TipoAccion.NicHandle).Values.GetValue("Tech", ForAll.k_DeleteValue))
                             Else
                                 Call Me.AddTaskDoDict(dictOrderAndAccions, fOrden, Tasks.TipoAccion.NicHandle)
                             End If
@@ -136,7 +136,7 @@ Partial Public Class frmActionsWithInfo
                                     ' NumericUpDown throws ArgumentOutOfRangeException when the
                                     ' stored years fall outside its Minimum and Maximum.
                                     Me.nudAutoAnos.Value = dictOrd(fOrden)(Tasks.TipoAccion.Autos).Values.GetValue("years", 1)
-                                    Me.buAutoPayMethod.Tag = New Serializing.KeyValue(dictOrd(fOrden)(Tasks.TipoAccion.Autos).Values.GetValue("tipoId", "<Eliminar_Valor>"), dictOrd(fOrden)(Tasks.TipoAccion.Autos).Values.GetValue("metodoId", "<Eliminar_Valor>"))
+                                    Me.buAutoPayMethod.Tag = New Serializing.KeyValue(dictOrd(fOrden)(Tasks.TipoAccion.Autos).Values.GetValue("tipoId", ForAll.k_DeleteValue), dictOrd(fOrden)(Tasks.TipoAccion.Autos).Values.GetValue("metodoId", ForAll.k_DeleteValue))
                                 End If
                             Else
                                 Call Me.AddTaskDoDict(dictOrderAndAccions, fOrden, Tasks.TipoAccion.Autos)

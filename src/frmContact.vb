@@ -131,7 +131,7 @@ Public Class frmContact
             ' that marker back, it loads the field as blank.
             If tx.Text = Nothing Then
                 ' Se ha puesto vacío, hay que eliminar el valor que haya en la base de datos, y enviar esto
-                Return "<Eliminar_Valor>"
+                Return ForAll.k_DeleteValue
             ElseIf tx.Text = My.Resources.Translates.distintValues Then
                 ' Han dejado "Valores distintos", la seleccion se ha mantenido, se returna lo mismo que antes
                 Return stRet
@@ -225,7 +225,7 @@ Public Class frmContact
                                 Throw New Exception(String.Format(My.Resources.Translates.No_se_pueden_modificar_los_datos_del_contacto_tal, dictContacts(eType).Value))
                             End Try
                         End If
-                    Case "<Eliminar_Valor>" ' Dejaría en blanco, ¡Cuidado!
+                    Case ForAll.k_DeleteValue ' Dejaría en blanco, ¡Cuidado!
                     Case Else
                         strValue = strData
                 End Select
@@ -265,7 +265,7 @@ Public Class frmContact
                                 Throw New Exception
                             End Try
                         End If
-                    Case "<Eliminar_Valor>" ' Dejaría en blanco, ¡Cuidado!
+                    Case ForAll.k_DeleteValue ' Dejaría en blanco, ¡Cuidado!
                     Case Else
                         strValue = strData
                 End Select

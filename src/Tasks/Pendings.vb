@@ -378,7 +378,7 @@ NextDomain:
             Select Case strReturn
                 ' This marker means the field should be cleared. The distinct-values marker and
                 ' Nothing fall through to the stored value instead.
-                Case k_DeleteValue : Return ""
+                Case ForAll.k_DeleteValue : Return ""
                 Case My.Resources.Translates.distintValues
                     Console.WriteLine("Distintos valores")
                 Case Nothing

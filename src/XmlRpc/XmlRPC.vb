@@ -328,8 +328,8 @@ NonTratoOValor:
                     strCommand = GetCommand(eCambio, CType(oParams, ListKeyValue).GetValue("Auto", False))
                     If CBool(CType(oParams, ListKeyValue).GetValue("Auto", False)) Then
                         ' years and metodoId are only sent when enabling auto-renewal.
-                        strNewValues.Add("years", CType(oParams, ListKeyValue).GetValue("years", "<Eliminar_Valor>"))
-                        strNewValues.Add("metodoId", CType(oParams, ListKeyValue).GetValue("metodoId", "<Eliminar_Valor>"))
+                        strNewValues.Add("years", CType(oParams, ListKeyValue).GetValue("years", ForAll.k_DeleteValue))
+                        strNewValues.Add("metodoId", CType(oParams, ListKeyValue).GetValue("metodoId", ForAll.k_DeleteValue))
                     End If
                 Case TipoCambio.Bloqueos
                     ' Lock and whois changes send an empty struct. The command name alone carries
